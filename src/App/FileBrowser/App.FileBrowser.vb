@@ -1,0 +1,184 @@
+Imports System.IO
+
+Namespace App.FileBrowser
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ClearSelectionLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents InvertSelectionLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents DetailsSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents ContentPanel As System.Windows.Forms.Panel
+    Friend WithEvents FirstSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents FilterLabel As System.Windows.Forms.Label
+    Friend WithEvents IncludeCheckBox As System.Windows.Forms.CheckBox
+
+    Private Sub OnSaveClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            GetFileListView(Me).Items.Clear()
+            _loadedContent = FolderBrowserDialog1.SelectedPath
+            SetToolStripItemText(GetStatusLabel1(Me), LookupResource(4798) & _loadedContent)
+            ' The counter restarts so that numbering of the new folder begins at 1.
+            _itemIndex = 0
+            iniciarBusqueda()
+            ' Any exception from the scan ends it, but the entries already added stay listed and
+            ' encontrados still runs.
+            Try
+                LoadDirectory(FolderBrowserDialog1.SelectedPath)
+            Catch ex As Exception
+            End Try
+            encontrados()
+        End If
+    End Sub
+
+    Private Sub AddFileItem(ByVal t As String)
+        _itemIndex += 1
+        ' A new item starts with an empty first column. Subitems 1 to 4 then hold the number,
+        ' name, size and full path, and PopulateListView reads them by these indexes.
+        Dim item As New ListViewItem
+        item.SubItems.Add(CStr(_itemIndex))
+        item.SubItems.Add(Path.GetFileName(t))
+        ' The size is bytes divided by 1024 and rounded to the nearest whole number, with halves
+        ' going to the even neighbour. For example, 1536 bytes shows as 2 and 2560 bytes also
+        ' shows as 2.
+        item.SubItems.Add(CStr(CLng(FileLen(t) / 1024)) & LookupResource(5240))
+        item.SubItems.Add(t)
+        GetFileListView(Me).Items.Add(item)
+        ' DoEvents keeps the form responsive while scanning, so other handlers can run before the
+        ' scan finishes.
+        Application.DoEvents()
+    End Sub
+
+    Private Sub LoadDirectory(ByVal e As String)
+        'Buscador recursivo de archivos
+        If Not e Is Nothing Then
+            Dim directorio As New DirectoryInfo(e)
+            Try
+                Dim im As FileInfo() = directorio.GetFiles(LookupResource(5248))
+                For Each fi As FileInfo In im
+                    AddFileItem(fi.FullName)
+                    Application.DoEvents()
+                Next
+                Dim im2 As FileInfo() = directorio.GetFiles(LookupResource(5262))
+                For Each fi As FileInfo In im2
+                    AddFileItem(fi.FullName)
+                Next
+                ' Subfolders are searched only while the option box is checked.
+                If GetOptionCheckBox(Me).Checked Then
+                    Dim dir As DirectoryInfo() = directorio.GetDirectories()
+                    Dim iter As Integer = 0
+                    While iter < dir.Length
+                        Dim difo As DirectoryInfo = dir(iter)
+
+                        LoadDirectory(difo.FullName)
+                        Application.DoEvents()
+                        iter += 1
+                    End While
+                End If
+            Catch u As DirectoryNotFoundException
+            End Try
+        End If
+    End Sub
+
+    Private Sub OnColumnWidthChanging(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs)
+        ' The column keeps its current width and the change is cancelled, so the user cannot
+        ' resize these columns.
+        e.NewWidth = GetListViewColumns(GetFileListView(Me)).Item(e.ColumnIndex).Width
+        e.Cancel = True
+    End Sub
+
+    Private Sub OnDetailsColumnWidthChanging(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs)
+        e.NewWidth = GetListViewColumns(GetResultListView(Me)).Item(e.ColumnIndex).Width
+        e.Cancel = True
+    End Sub
+
+    Private Sub OnSelectAllLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        Dim i As Integer = 0
+        Dim total As Integer = GetFileListView(Me).Items.Count - 1
+        While i <= total
+            GetFileListView(Me).Items(i).Checked = True
+            i += 1
+        End While
+    End Sub
+
+    Private Sub OnClearSelectionLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        Dim i As Integer = 0
+        Dim total As Integer = GetFileListView(Me).Items.Count - 1
+        While i <= total
+            GetFileListView(Me).Items(i).Checked = False
+            i += 1
+        End While
+    End Sub
+
+    Private Sub OnInvertSelectionLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        Dim i As Integer = 0
+        Dim total As Integer = GetFileListView(Me).Items.Count - 1
+        While i <= total
+            If GetFileListView(Me).Items(i).Checked = True Then
+                GetFileListView(Me).Items(i).Checked = False
+            Else
+                GetFileListView(Me).Items(i).Checked = True
+            End If
+            i += 1
+        End While
+
+    End Sub
+
+    Private Sub PopulateListView(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim item As ListViewItem
+        Dim iob As Integer = 0
+        Dim bol As Integer = GetFileListView(Me).Items.Count - 1
+        While iob <= bol
+            If GetFileListView(Me).Items(iob).Checked Then
+                item = New ListViewItem
+                ' The new entry is numbered after the entries already in the result list. Name,
+                ' size and path are copied from subitems 2 to 4.
+                item.SubItems.Add(CStr(GetResultListView(Me).Items.Count + 1))
+                Try
+                    item.SubItems.Add(GetFileListView(Me).Items(iob).SubItems(2).Text)
+                Catch ex As Exception
+                    item.SubItems.Add("")
+                End Try
+                Try
+                    item.SubItems.Add(GetFileListView(Me).Items(iob).SubItems(3).Text)
+                Catch ex As Exception
+                    item.SubItems.Add("")
+                End Try
+                Try
+                    item.SubItems.Add(GetFileListView(Me).Items(iob).SubItems(4).Text)
+                Catch ex As Exception
+                    item.SubItems.Add("")
+                End Try
+                GetResultListView(Me).Items.Add(item)
+            End If
+
+            iob = iob + 1
+        End While
+
+        ' Removal runs backward so that removing an entry does not shift the entries still to be
+        ' checked.
+        Dim ibo As Integer = GetFileListView(Me).Items.Count - 1
+        While ibo >= 0
+            If GetFileListView(Me).Items(ibo).Checked Then
+                GetFileListView(Me).Items(ibo).Remove()
+            End If
+            ibo = ibo - 1
+        End While
+
+        ' The remaining entries are renumbered 1 to n in their current order.
+        Dim num As Integer = GetFileListView(Me).Items.Count - 1
+        While num >= 0
+            Try
+                GetFileListView(Me).Items(num).SubItems(1).Text = CStr(num + 1)
+            Catch ex As Exception
+            End Try
+            num = num - 1
+        End While
+
+    End Sub
+
+
+End Class
+End Namespace

@@ -1,0 +1,78 @@
+Namespace App.FileBrowser
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Holds the form's non-control components so that Dispose can release them together with the
+    ''' form.
+    ''' </summary>
+    Private _components As System.ComponentModel.IContainer
+    Friend WithEvents _firstListView As System.Windows.Forms.ListView
+    Friend WithEvents _firstListColumn3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents _firstListColumn2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents _firstListColumn4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents _firstListColumn9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents _firstContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents _deleteSingleMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _deleteSelectedMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _firstSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents _addSingleMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _addSelectedMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _fourthSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents _selectAllMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _deselectAllMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _invertSelectionMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _statusStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents _statusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents _statusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents _openFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents _folderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents _thirdPanel As System.Windows.Forms.Panel
+    Friend WithEvents _linkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents _linkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents _linkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents _linkLabel4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents _clearSelectionLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents _invertSelectionLink As System.Windows.Forms.LinkLabel
+    Friend WithEvents _detailsSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents _label3 As System.Windows.Forms.Label
+    Friend WithEvents _contentPanel As System.Windows.Forms.Panel
+    Friend WithEvents _firstSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents _label2 As System.Windows.Forms.Label
+    Friend WithEvents _filterLabel As System.Windows.Forms.Label
+    Friend WithEvents _includeCheckBox As System.Windows.Forms.CheckBox
+
+    Public Sub New()
+        ' The base Form must be constructed before InitializeComponent adds controls to it.
+        MyBase.New()
+
+        InitializeComponent()
+
+        '添加任何初始化
+    End Sub
+    Private _loadedContent As Object
+    Private _itemIndex As Integer = 0
+    ''' <summary>
+    ''' Keeps the debugger from stepping into Dispose.
+    ''' </summary>
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overloads Overrides Sub Dispose(disposing As Boolean)
+        ' The Finally makes sure the base Form always releases its handle and controls, even if
+        ' disposing the container throws.
+        Try
+            ' When disposing is False, the call comes from the finalizer, so the managed
+            ' components must not be touched.
+            If disposing Then
+                ' This guard avoids a NullReferenceException when no container was ever created.
+                If _components IsNot Nothing Then
+                    _components.Dispose()
+                End If
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+End Class
+
+End Namespace

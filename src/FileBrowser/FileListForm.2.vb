@@ -1,0 +1,181 @@
+Imports System
+Imports System.IO
+
+Namespace FileBrowser
+Partial Friend Class FileListForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Splitter2 As System.Windows.Forms.Splitter
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+
+    Private Sub HandleNoOp(ByVal sender As Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub ChooseFolderAndLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+
+        Dim IsFolderSelected As Boolean
+
+        IsFolderSelected = FolderBrowserDialog1.ShowDialog() = DialogResult.OK
+
+        If IsFolderSelected = True Then
+
+            ListView1.Items.Clear()
+            _searchText = FolderBrowserDialog1.SelectedPath
+
+            ToolStripStatusLabel1.Text = "" & _searchText
+
+            ' Reset so each new folder's rows are numbered from 1 again.
+            _fileCount = 0
+
+            InvokeRefreshFileList(Me)
+
+            Try
+
+                LoadFiles(FolderBrowserDialog1.SelectedPath)
+
+            Catch ex As Exception
+            End Try
+
+            InvokeClearFileSelection(Me)
+
+        End If
+
+    End Sub
+
+
+    Private Sub AddListItem(ByVal itm As String)
+
+        Dim lvi As ListViewItem
+        ' Incremented before use, so numbering starts at 1 after the reset in ChooseFolderAndLoad.
+        _fileCount = _fileCount + 1
+        lvi = New ListViewItem
+        ' The item has no text of its own, so the first column stays empty and the running number
+        ' goes in the second.
+        lvi.SubItems.Add(CStr(_fileCount))
+        lvi.SubItems.Add(Path.GetFileName(itm))
+        ' CLng rounds half to even, so 1536 bytes (1.5 KB) shows 2, 2560 bytes (2.5 KB) also shows
+        ' 2, and files under 512 bytes show 0.
+        lvi.SubItems.Add(CStr(CLng(FileLen(itm) / 1024)) & "")
+        lvi.SubItems.Add(itm)
+
+        ListView1.Items.Add(lvi)
+        ' Lets the form repaint, so rows appear while the scan is still running.
+        Application.DoEvents()
+
+    End Sub
+
+    Private Sub LoadFiles(ByVal strDirectory As String)
+
+        If strDirectory Is Nothing Then Exit Sub
+
+        Dim di As New IO.DirectoryInfo(strDirectory)
+        Dim fi As IO.FileInfo
+        Dim diar1 As IO.DirectoryInfo
+
+        ' Only DirectoryNotFoundException is caught here, so any other exception leaves the whole
+        ' walk and is swallowed by the caller; rows already added stay listed.
+        Try
+
+            For Each fi In di.GetFiles("*.*")
+                AddListItem(fi.FullName)
+                Application.DoEvents()
+            Next
+
+            For Each fi In di.GetFiles("")
+                AddListItem(fi.FullName)
+            Next
+
+            If CheckBox2.Checked Then
+
+                ' Recurses once per subfolder, as deep as the tree goes, and only while CheckBox2
+                ' is checked.
+                For Each diar1 In di.GetDirectories
+                    LoadFiles(diar1.FullName)
+                    Application.DoEvents()
+                Next
+
+            End If
+
+        Catch E1 As System.IO.DirectoryNotFoundException
+
+        End Try
+
+    End Sub
+
+
+    Private Sub OnPrimaryColumnWidthChanging(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles ListView1.ColumnWidthChanging
+
+        ' Keeping the current width and cancelling stops the column being resized.
+        e.NewWidth = ListView1.Columns(e.ColumnIndex).Width
+
+        e.Cancel = True
+
+    End Sub
+
+    Private Sub OnSecondaryColumnWidthChanging(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs)
+
+        e.NewWidth = ListView2.Columns(e.ColumnIndex).Width
+
+        e.Cancel = True
+
+    End Sub
+
+    Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+
+        Dim i As Integer
+        Dim liv As Integer
+        ' With no rows, liv is -1 and the loop does not run.
+        liv = ListView1.Items.Count - 1
+
+        For i = 0 To liv
+
+            ListView1.Items(i).Checked = True
+
+        Next i
+
+    End Sub
+
+
+    Private Sub DeselectAllItems(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+
+        Dim i As Integer
+
+        For i = 0 To ListView1.Items.Count - 1
+
+            ListView1.Items(i).Checked = False
+
+        Next i
+
+    End Sub
+
+    Private Sub InvertSelection(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+
+        Dim i As Integer
+        Dim liv As Integer
+        liv = ListView1.Items.Count - 1
+
+        For i = 0 To liv
+
+            ListView1.Items(i).Checked = Not ListView1.Items(i).Checked
+
+        Next i
+
+    End Sub
+
+
+End Class
+End Namespace

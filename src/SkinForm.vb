@@ -1,0 +1,177 @@
+Imports System.Runtime.InteropServices
+Imports System.Drawing
+Imports System.Drawing.Drawing2D
+
+
+''' <summary>
+''' Layered, click-through shadow window that follows a SkinMain and reaches 5 pixels past it on
+''' every side. For example, a 396x170 form at (100,100) gets a 406x180 shadow at (95,95).
+''' </summary>
+Class SkinForm
+    Inherits Form
+
+    Public Sub New(ByVal skinMain_0 As SkinMain)
+        Me.mainForm = skinMain_0
+        Me.InitializeComponent()
+
+        Me.TopMost = skinMain_0.TopMost
+        skinMain_0.BringToFront()
+        Me.ShowInTaskbar = False
+
+        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        Me.Location = New Point(skinMain_0.Location.X - 5, skinMain_0.Location.Y - 5)
+        Me.Icon = skinMain_0.Icon
+        Me.ShowIcon = skinMain_0.ShowIcon
+
+        Me.Width = skinMain_0.Width + 10
+        Me.Height = skinMain_0.Height + 10
+        Me.Text = skinMain_0.Text
+
+        ' These handlers keep the shadow's position, size and visibility in step with the main
+        ' form.
+        AddHandler skinMain_0.LocationChanged, AddressOf Me.MainForm_LocationChanged
+        AddHandler skinMain_0.SizeChanged, AddressOf Me.MainForm_SizeChanged
+        AddHandler skinMain_0.VisibleChanged, AddressOf Me.MainForm_VisibleChanged
+
+        Me.UpdateSkin()
+        Me.SetLayeredStyle()
+    End Sub
+
+    ''' <summary>
+    ''' Repeats the constructor's setup, and every call adds another set of the three handlers.
+    ''' </summary>
+    Private Sub AttachToMain()
+
+        Me.TopMost = CType(Me.mainForm, Form).TopMost
+        CType(Me.mainForm, Control).BringToFront()
+        Me.ShowInTaskbar = False
+
+        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        Me.Location = New Point(CType(Me.mainForm, Form).Location.X - 5, CType(Me.mainForm, Form).Location.Y - 5)
+        Me.Icon = CType(Me.mainForm, Form).Icon
+        Me.ShowIcon = CType(Me.mainForm, Form).ShowIcon
+
+
+        Me.Width = CType(Me.mainForm, Control).Width + 10
+        Me.Height = CType(Me.mainForm, Control).Height + 10
+        Me.Text = CType(Me.mainForm, Form).Text
+
+
+        AddHandler CType(Me.mainForm, Control).LocationChanged, AddressOf Me.MainForm_LocationChanged
+        AddHandler CType(Me.mainForm, Control).SizeChanged, AddressOf Me.MainForm_SizeChanged
+        AddHandler CType(Me.mainForm, Control).VisibleChanged, AddressOf Me.MainForm_VisibleChanged
+
+        Me.UpdateSkin()
+        Me.SetLayeredStyle()
+
+    End Sub
+
+
+    Protected Overrides ReadOnly Property CreateParams As CreateParams
+        Get
+            Dim createParams_ As CreateParams = MyBase.CreateParams
+            ' 524288 is WS_EX_LAYERED, which UpdateLayeredWindow requires.
+            createParams_.ExStyle = (createParams_.ExStyle Or 524288)
+            Return createParams_
+        End Get
+    End Property
+
+    Private Sub SetStyles()
+        Me.SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.DoubleBuffer Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint, True)
+        Me.UpdateStyles()
+        Me.AutoScaleMode = AutoScaleMode.None
+    End Sub
+
+    Private Sub MainForm_LocationChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Me.Location = New Point(CType(Me.mainForm, Control).Left - 5, CType(Me.mainForm, Control).Top - 5)
+    End Sub
+    Private Sub MainForm_SizeChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Me.Width = CType(Me.mainForm, Control).Width + 10
+        Me.Height = CType(Me.mainForm, Control).Height + 10
+        ' The layered image is sized from the main form, so it must be redrawn after every resize.
+        Me.UpdateSkin()
+    End Sub
+
+    Private Sub MainForm_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Me.Visible = CType(Me.mainForm, Control).Visible
+    End Sub
+
+    Private Sub SetLayeredStyle()
+        Dim windowLong As Integer = Win32.GetWindowLongA(Me.Handle, -20)
+        ' Replaces the extended style with exactly WS_EX_LAYERED plus WS_EX_TRANSPARENT (0x80020),
+        ' so clicks fall through the shadow. Any other extended bits are dropped.
+        Win32.SetWindowLongA(Me.Handle, -20, 524320)
+    End Sub
+
+    ''' <summary>
+    ''' 调整大小
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Sub UpdateSkin()
+        Dim bitmap As New Bitmap(CType(Me.mainForm, Control).Width + 10, CType(Me.mainForm, Control).Height + 10)
+        Dim forZoom As New Rectangle(20, 20, 20, 20)
+        Dim m_g As Graphics = Graphics.FromImage(bitmap)
+        m_g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        m_g.PixelOffsetMode = PixelOffsetMode.HighQuality
+
+        RenderHelper.DrawBackgroundZoomByPic(m_g, Global.My.Resources.Resources.Shadow, Me.ClientRectangle, Rectangle.FromLTRB(forZoom.X, forZoom.Y, forZoom.Width, forZoom.Height), 1, 1)
+        ' A new Bitmap(w, h) is 32bpp ARGB, so this throws only if the bitmap's format is changed.
+        If (Not Image.IsCanonicalPixelFormat(bitmap.PixelFormat)) Or (Not Image.IsAlphaPixelFormat(bitmap.PixelFormat)) Then
+            Throw New ApplicationException("图片必须是32位带Alhpa通道的图片。")
+        End If
+        Dim hObject_ As IntPtr = IntPtr.Zero
+        Dim dc As IntPtr = Win32.GetDC(IntPtr.Zero)
+        Dim wnd As IntPtr = IntPtr.Zero
+        Dim windowDC As IntPtr = Win32.CreateCompatibleDC(dc)
+        Try
+            Dim destination As New Win32.POINT(Me.Left, Me.Top)
+            Dim size As New Win32.SIZE(Me.Width, Me.Height)
+            Dim pblend As New Win32.BLENDFUNCTION
+            Dim poin As New Win32.POINT(0, 0)
+            ' GetHbitmap creates a GDI bitmap that must be freed with DeleteObject, which the
+            ' Finally block does.
+            wnd = bitmap.GetHbitmap(Color.FromArgb(0))
+            ' The previous object is kept so it can be selected back before the bitmap is deleted.
+            hObject_ = Win32.SelectObject(windowDC, wnd)
+            ' Source-over with constant alpha 255 and AlphaFormat 1 (AC_SRC_ALPHA) lets each
+            ' pixel's own alpha set the shadow's opacity. Flag 2 is ULW_ALPHA.
+            pblend.BlendOp = 0
+            pblend.SourceConstantAlpha = Byte.Parse("255")
+            pblend.AlphaFormat = 1
+            pblend.BlendFlags = 0
+            Win32.UpdateLayeredWindow(Me.Handle, dc, destination, size, windowDC, poin, 0, pblend, 2)
+        Finally
+            ' Order matters here: deselect the bitmap before deleting it, then release the screen
+            ' DC and delete the memory DC.
+            If wnd <> IntPtr.Zero Then
+                Win32.SelectObject(windowDC, hObject_)
+                Win32.DeleteObject(wnd)
+            End If
+            Win32.ReleaseDC(IntPtr.Zero, dc)
+            Win32.DeleteDC(windowDC)
+        End Try
+    End Sub
+
+
+    ' Fields
+    Private mainForm As Object
+
+
+    Friend Class WindowStyleHelper
+
+        ' Methods
+        Public Sub New()
+        End Sub
+
+        Public Shared Sub SetResizable(ByVal control_0 As Control)
+            Dim hWnd As New HandleRef(control_0, control_0.Handle)
+            Dim windowLong As Integer = Win32.GetWindowLongA(hWnd.Handle, -16)
+            hWnd = New HandleRef(control_0, control_0.Handle)
+            ' -16 is GWL_STYLE. This adds WS_THICKFRAME and WS_MINIMIZEBOX and keeps the existing
+            ' style bits.
+            Win32.SetWindowLongA(hWnd.Handle, -16, windowLong Or &H40000 Or &H20000)
+        End Sub
+
+
+    End Class
+End Class
