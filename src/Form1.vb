@@ -74,7 +74,7 @@ Partial Class Form1
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' The process ends at once if the DLL's MD5 differs from a2. This runs before the native
         ' call.
-        If MD5File(Application.StartupPath & "\QueryInformation32.dll") <> a2 Then
+        If FileHashing.FileHasher.HashFile(Application.StartupPath & "\QueryInformation32.dll") <> a2 Then
             End
         End If
         ' The pointer is only read in RunWorkerCompleted, on the UI thread, after this returns.
@@ -113,14 +113,14 @@ Partial Class Form1
             If temp.Length > 2 Then
                 For i As Integer = 1 To v.Length - 1
                     If Check(v(i)) Then
-                        MyVariable.RegSuccess = True
+                        RegistryAccess.RegistryHelper._initialized = True
                         Exit Sub
                     End If
                 Next
                 GoTo a9
             Else
                 If Check(num) Then
-                    MyVariable.RegSuccess = True
+                    RegistryAccess.RegistryHelper._initialized = True
 
                     Exit Sub
                 End If
@@ -132,7 +132,7 @@ a9:
         End Try
 
         ' The Buy item is enabled only when no candidate matched.
-        If MyVariable.RegSuccess = False Then
+        If RegistryAccess.RegistryHelper._initialized = False Then
             Me.BuyToolStripMenuItem.Enabled = True
         End If
     End Sub
@@ -146,12 +146,12 @@ a9:
 
             Dim id As String = ""
             ' An ID in config.ini takes precedence over GetNum.
-            id = ReflectString(Application.StartupPath & "/config.ini", "Setting", "ID", "")
+            id = IniInterop.IniFileApi.ReflectString(Application.StartupPath & "/config.ini", "Setting", "ID", "")
             If id = "" Or id Is Nothing Then
-                id = GetNum()
+                id = RegistryAccess.RegistryHelper.ReadRegistryValue()
             End If
 
-            passwords = key54(passwords, "<LICENSE_KEY>")
+            passwords = RegistryAccess.RegistryHelper.dti(passwords, "<LICENSE_KEY>")
             If passwords.Length > 10 Then
                 passwords = Mid(passwords, 1, 10)
             End If
@@ -190,18 +190,18 @@ a9:
             If v.Length > 2 Then
                 For i As Integer = 1 To v.Length - 1
                     If Check(v(i)) Then
-                        MyVariable.RegSuccess = True
+                        RegistryAccess.RegistryHelper._initialized = True
                         GoTo a8
                     End If
                 Next
                 GoTo a8
             Else
                 If Check(num) Then
-                    MyVariable.RegSuccess = True
+                    RegistryAccess.RegistryHelper._initialized = True
                 End If
             End If
 a8:
-            If MyVariable.RegSuccess = False Then
+            If RegistryAccess.RegistryHelper._initialized = False Then
                 Me.BuyToolStripMenuItem.Enabled = True
                 Dim myb As New MyBox("注册失败!", "point")
                 myb.ShowDialog()
@@ -217,5 +217,16 @@ a8:
     Private Sub ImportantToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportantToolStripMenuItem.Click
         Dim intro As New important
         intro.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' The machine code of a hardware ID: its MD5 as dashed hex pairs. Callers keep 17 characters.
+    ''' </summary>
+    Private Function Decrypt(ByVal hardwareId As String) As String
+        Return FileHashing.FileHasher.HashText(hardwareId)
+    End Function
+
+    Private Sub TabControl1_SelectedItemChanged(ByVal sender As Object, ByVal e As EventArgs)
+        TabControl1.SelectedItem.Form.Focus()
     End Sub
 End Class

@@ -38,6 +38,15 @@ Class SkinForm
     End Sub
 
     ''' <summary>
+    ''' Shadow for any other borderless form, such as a MovableForm.
+    ''' </summary>
+    Public Sub New(ByVal form As Form)
+        Me.mainForm = form
+        Me.InitializeComponent()
+        Me.AttachToMain()
+    End Sub
+
+    ''' <summary>
     ''' Repeats the constructor's setup, and every call adds another set of the three handlers.
     ''' </summary>
     Private Sub AttachToMain()
@@ -114,7 +123,7 @@ Class SkinForm
         m_g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         m_g.PixelOffsetMode = PixelOffsetMode.HighQuality
 
-        RenderHelper.DrawBackgroundZoomByPic(m_g, Global.My.Resources.Resources.Shadow, Me.ClientRectangle, Rectangle.FromLTRB(forZoom.X, forZoom.Y, forZoom.Width, forZoom.Height), 1, 1)
+        App.ImageLayout.ImageLayoutHelper.DrawBorderedImage(m_g, Global.My.Resources.Resources.Shadow, Me.ClientRectangle, Rectangle.FromLTRB(forZoom.X, forZoom.Y, forZoom.Width, forZoom.Height), 1, 1)
         ' A new Bitmap(w, h) is 32bpp ARGB, so this throws only if the bitmap's format is changed.
         If (Not Image.IsCanonicalPixelFormat(bitmap.PixelFormat)) Or (Not Image.IsAlphaPixelFormat(bitmap.PixelFormat)) Then
             Throw New ApplicationException("图片必须是32位带Alhpa通道的图片。")
@@ -124,10 +133,10 @@ Class SkinForm
         Dim wnd As IntPtr = IntPtr.Zero
         Dim windowDC As IntPtr = Win32.CreateCompatibleDC(dc)
         Try
-            Dim destination As New Win32.POINT(Me.Left, Me.Top)
-            Dim size As New Win32.SIZE(Me.Width, Me.Height)
-            Dim pblend As New Win32.BLENDFUNCTION
-            Dim poin As New Win32.POINT(0, 0)
+            Dim destination As New Win32.NativePoint(Me.Left, Me.Top)
+            Dim size As New Win32.NativeSize(Me.Width, Me.Height)
+            Dim pblend As New Win32.NativeBlendFunction
+            Dim poin As New Win32.NativePoint(0, 0)
             ' GetHbitmap creates a GDI bitmap that must be freed with DeleteObject, which the
             ' Finally block does.
             wnd = bitmap.GetHbitmap(Color.FromArgb(0))

@@ -86,7 +86,7 @@ Class SkinMain
         Dim rect_0 As New Rectangle(Point.Empty, MyBase.Size)
         ' The path is widened and unioned back in so the outline's edge pixels stay inside the
         ' region.
-        graphicsPath_ = GraphicsPathHelper.GetRoundRect(rect_0, 6, 0, True)
+        graphicsPath_ = RoundedShapes.RoundedPathBuilder.CreateRoundedPath(rect_0, 6, 0, True)
         Dim region As New Region(graphicsPath_)
         graphicsPath_.Widen(Pens.White)
         region.Union(graphicsPath_)

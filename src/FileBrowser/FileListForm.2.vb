@@ -41,7 +41,7 @@ Partial Friend Class FileListForm
             ' Reset so each new folder's rows are numbered from 1 again.
             _fileCount = 0
 
-            InvokeRefreshFileList(Me)
+            ResetCheckBoxes()
 
             Try
 
@@ -50,7 +50,7 @@ Partial Friend Class FileListForm
             Catch ex As Exception
             End Try
 
-            InvokeClearFileSelection(Me)
+            SetCheckBoxes()
 
         End If
 

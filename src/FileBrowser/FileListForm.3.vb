@@ -123,15 +123,15 @@ Namespace FileBrowser
         End Sub
 
         Private Sub RefreshToolbarState(sender As Object, e As EventArgs)
-            RefreshFileList()
+            ResetCheckBoxes()
             ' Without registration, a list of more than five entries is refused before anything is
             ' processed. A list of exactly one entry, or an empty list, also gets only a message.
             If Not RegistryAccess.RegistryHelper._initialized And ListView2.Items.Count > 5 Then
-                Dim limitMessage As New PngViewer.MainForm("", "")
+                Dim limitMessage As New MyBox("", "")
                 limitMessage.ShowDialog()
             ElseIf ListView2.Items.Count > 0 Then
                 If ListView2.Items.Count = 1 Then
-                    Dim singleMessage As New PngViewer.MainForm("", "")
+                    Dim singleMessage As New MyBox("", "")
                     singleMessage.ShowDialog()
                 Else
                     ' Every row is unchecked first, so the checkmarks that follow reflect only
@@ -140,17 +140,17 @@ Namespace FileBrowser
                         ListView2.Items(i).Checked = False
                     Next
                     If RadioButton1.Checked Then
-                        SelectAllFiles()
+                        RunValidation()
                     Else
-                        InvertFileSelection()
+                        LoadTablesFromSheet()
                     End If
                 End If
             Else
-                Dim emptyMessage As New PngViewer.MainForm("", "")
+                Dim emptyMessage As New MyBox("", "")
                 emptyMessage.ShowDialog()
             End If
             ' Runs on every path, including the refused and message-only ones.
-            ClearFileSelection()
+            SetCheckBoxes()
         End Sub
 
         Private Sub RunValidation()
@@ -162,13 +162,13 @@ Namespace FileBrowser
                 If CheckBox3.Checked Then
                     If alternateExporter.ExportListViewAlternate(ListView2, _searchText, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
-                        Dim doneMessage As New PngViewer.MainForm("", "")
+                        Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
                     End If
                 Else
                     If exporter.ExportListViewWithPrompt(ListView2, _searchText, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
-                        Dim doneMessage As New PngViewer.MainForm("", "")
+                        Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
                     End If
                 End If
@@ -176,13 +176,13 @@ Namespace FileBrowser
                 If CheckBox3.Checked Then
                     If alternateExporter.ExportListView(ListView2, _searchText, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
-                        Dim doneMessage As New PngViewer.MainForm("", "")
+                        Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
                     End If
                 Else
                     If exporter.ExportListViewToFile(ListView2, _searchText, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
-                        Dim doneMessage As New PngViewer.MainForm("", "")
+                        Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
                     End If
                 End If
@@ -214,7 +214,7 @@ Namespace FileBrowser
             Next
             If SpreadsheetExport.SheetExporter.ExportWorkbookWithDialog(tables, _searchText, ToolStripStatusLabel2) Then
                 Me.Focus()
-                Dim doneMessage As New PngViewer.MainForm("", "")
+                Dim doneMessage As New MyBox("", "")
                 doneMessage.ShowDialog()
                 ToolStripStatusLabel2.Text = ""
             End If
@@ -232,10 +232,6 @@ Namespace FileBrowser
             RadioButton2.Enabled = False
             Label2.Enabled = False
             Label1.Enabled = False
-            TextBox1.Enabled = False
-            Button5.Enabled = False
-            Button6.Enabled = False
-            Button7.Enabled = False
             CheckBox1.Enabled = False
             CheckBox3.Enabled = False
         End Sub
@@ -251,10 +247,6 @@ Namespace FileBrowser
             RadioButton2.Enabled = True
             Label2.Enabled = True
             Label1.Enabled = True
-            TextBox1.Enabled = True
-            Button5.Enabled = True
-            Button6.Enabled = True
-            Button7.Enabled = True
             ' CheckBox1 and CheckBox3 are re-enabled only in RadioButton1 mode. Otherwise they
             ' keep whatever state they had, which is disabled after ResetCheckBoxes.
             If RadioButton1.Checked Then

@@ -52,18 +52,9 @@ Partial Class FileListForm
     Friend WithEvents _button2Control As System.Windows.Forms.Button
     Friend WithEvents _button1Control As System.Windows.Forms.Button
     Friend WithEvents _listView1Control As System.Windows.Forms.ListView
-    Friend WithEvents _columnHeader3 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents _columnHeader2 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents _columnHeader4 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents _splitter2 As System.Windows.Forms.Splitter
-    Friend WithEvents _splitter1 As System.Windows.Forms.Splitter
-    Friend WithEvents _checkBox2 As System.Windows.Forms.CheckBox
-    Friend WithEvents _columnHeader9 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents _columnHeader10 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _statusStrip As System.Windows.Forms.StatusStrip
     Friend WithEvents _statusLabelOne As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents _statusLabelTwo As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents _checkBox3 As System.Windows.Forms.CheckBox
     Private _searchText As Object
     Private _fileCount As Integer = 0
 

@@ -47,5 +47,13 @@ Partial Class FileListForm
     Friend Overridable Sub SetHintTooltip(value As System.Windows.Forms.ToolTip)
         _toolTip = value
     End Sub
+
+    Private Shared Function GetString(ByVal index As Integer) As String
+        Return CStr(Global.ResourceStore.StringResources.eeh(index))
+    End Function
+
+    Private Shared Function GetThemeColor() As System.Drawing.Color
+        Return System.Drawing.Color.White
+    End Function
 End Class
 End Namespace

@@ -122,7 +122,7 @@ Namespace ListViewExport
                 sheet = Nothing
                 workbook = Nothing
                 source = Nothing
-                Dim errorForm As New PngViewer.MainForm(ex.ToString(), "Thanh tra")
+                Dim errorForm As New MyBox(ex.ToString(), "Thanh tra")
                 errorForm.ShowDialog()
                 Return False
             End Try
@@ -233,7 +233,7 @@ Namespace ListViewExport
                 sheet = Nothing
                 workbook = Nothing
                 source = Nothing
-                Dim errorForm As New PngViewer.MainForm(ex.ToString(), "Thanh tra")
+                Dim errorForm As New MyBox(ex.ToString(), "Thanh tra")
                 errorForm.ShowDialog()
                 Return False
             End Try
@@ -346,7 +346,7 @@ Namespace ListViewExport
                 sheet = Nothing
                 workbook = Nothing
                 source = Nothing
-                Dim errorForm As New PngViewer.MainForm(ex.ToString(), "Thanh tra")
+                Dim errorForm As New MyBox(ex.ToString(), "Thanh tra")
                 errorForm.ShowDialog()
                 Return False
             End Try

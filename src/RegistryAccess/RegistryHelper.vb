@@ -6,7 +6,7 @@ Namespace RegistryAccess
 
         Public Sub SaveRegistryValue(ByVal value As Object)
             Dim rgs, rgs3 As RegistryKey
-            rgs = App.Hosting.AppGlobals.Computer.Registry.CurrentUser
+            rgs = My.Computer.Registry.CurrentUser
             ' The key is opened writable so the same handle can take SetValue. If it is absent,
             ' OpenSubKey returns Nothing and CreateSubKey below makes it under the current user.
             rgs3 = rgs.OpenSubKey(CStr(ResourceStore.StringResources.eeh(6050)), True)
@@ -33,7 +33,7 @@ Namespace RegistryAccess
             Dim dfx As Boolean
             Dim R As New Random
             tmpID = ""
-            rgs = App.Hosting.AppGlobals.Computer.Registry.CurrentUser
+            rgs = My.Computer.Registry.CurrentUser
             rgs3 = rgs.OpenSubKey(CStr(ResourceStore.StringResources.eeh(6050)), True)
             dfx = (rgs3 Is Nothing)
             If dfx Then
@@ -46,6 +46,14 @@ Namespace RegistryAccess
                 tmpID = CStr(rgs3.GetValue(CStr(ResourceStore.StringResources.eeh(6066))))
             End If
             Return tmpID
+        End Function
+
+        ''' <summary>
+        ''' The registration code of a machine code under a key: the code encrypted with the key.
+        ''' Callers keep the first 10 characters.
+        ''' </summary>
+        Public Function dti(ByVal code As String, ByVal key As String) As String
+            Return New Cryptography.StringCipher(key).Encrypt(code)
         End Function
     End Module
 End Namespace

@@ -25,11 +25,8 @@ Friend Module LocalizedResources
             ' The manager is created on first use and the same instance is returned on every later
             ' call. Object.ReferenceEquals is used so the check is a plain reference test.
             If AreSameReference(resourceMan, Nothing) Then
-                ' The resource base name comes from GetResourceString, and the resources are read
-                ' from the assembly of the resolved type. Both must match the embedded resource
-                ' file, or every bitmap lookup fails.
-                Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager(CType(GetResourceString(5616), String), ResolveType(GetTypeHandle(33554482)).Assembly)
-                resourceMan = temp
+                ' These are the program's own resources, the set that My.Resources reads.
+                resourceMan = Global.My.Resources.Resources.ResourceManager
             End If
             ' The cast cannot fail, because only a ResourceManager is ever stored in resourceMan.
             Return CType(resourceMan, Global.System.Resources.ResourceManager)

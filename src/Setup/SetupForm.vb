@@ -44,6 +44,11 @@ Partial Friend Class SetupForm
     End Sub
 
 
+    Public Sub New(ByVal machineId As String)
+        Me.machineId = machineId
+        InitializeComponent()
+    End Sub
+
     Private machineId As String
     Private Sub SetupForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 

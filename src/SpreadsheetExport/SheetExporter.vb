@@ -104,7 +104,7 @@ Friend Class SheetExporter
 
                 Catch ex As Exception
                     p_result = False
-                    Dim fm As New PngViewer.MainForm(ResourceStore.StringResources.eeh(1500), ResourceStore.StringResources.eeh(1462))
+                    Dim fm As New MyBox(ResourceStore.StringResources.eeh(1500), ResourceStore.StringResources.eeh(1462))
                     fm.ShowDialog()
                 End Try
             ElseIf s_Ext = ResourceStore.StringResources.eeh(1540) Then
@@ -149,17 +149,17 @@ Friend Class SheetExporter
 
                 Catch ex As Exception
                     p_result = False
-                    Dim fm As New PngViewer.MainForm(ResourceStore.StringResources.eeh(1500), ResourceStore.StringResources.eeh(1462))
+                    Dim fm As New MyBox(ResourceStore.StringResources.eeh(1500), ResourceStore.StringResources.eeh(1462))
                     fm.ShowDialog()
                 End Try
             Else
                 p_result = False
-                Dim fm As New PngViewer.MainForm(ResourceStore.StringResources.eeh(1552), ResourceStore.StringResources.eeh(1462))
+                Dim fm As New MyBox(ResourceStore.StringResources.eeh(1552), ResourceStore.StringResources.eeh(1462))
                 fm.ShowDialog()
             End If
         Catch ex As System.Exception
             p_result = False
-            Dim fm As New PngViewer.MainForm(ResourceStore.StringResources.eeh(1552), ResourceStore.StringResources.eeh(1462))
+            Dim fm As New MyBox(ResourceStore.StringResources.eeh(1552), ResourceStore.StringResources.eeh(1462))
             fm.ShowDialog()
         Finally
         End Try

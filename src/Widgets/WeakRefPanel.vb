@@ -101,6 +101,15 @@ Namespace Widgets
             CType(e, WeakRefPanel).SetStyle(style, value)
         End Sub
 
+        Private components As System.ComponentModel.IContainer
+
+        ''' <summary>
+        ''' The panel's designer part, as RenderPanel's InitializeComponent.
+        ''' </summary>
+        Friend Shared Sub InitializeInstance(ByVal panel As WeakRefPanel)
+            panel.components = New System.ComponentModel.Container()
+        End Sub
+
     End Class
 
 End Namespace

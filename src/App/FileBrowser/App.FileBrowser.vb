@@ -4,21 +4,11 @@ Namespace App.FileBrowser
 Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
-    Friend WithEvents ClearSelectionLink As System.Windows.Forms.LinkLabel
-    Friend WithEvents InvertSelectionLink As System.Windows.Forms.LinkLabel
-    Friend WithEvents DetailsSplitter As System.Windows.Forms.Splitter
-    Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents ContentPanel As System.Windows.Forms.Panel
-    Friend WithEvents FirstSplitter As System.Windows.Forms.Splitter
-    Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents FilterLabel As System.Windows.Forms.Label
-    Friend WithEvents IncludeCheckBox As System.Windows.Forms.CheckBox
 
     Private Sub OnSaveClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If FolderBrowser.ShowDialog() = Windows.Forms.DialogResult.OK Then
             GetFileListView(Me).Items.Clear()
-            _loadedContent = FolderBrowserDialog1.SelectedPath
+            _loadedContent = FolderBrowser.SelectedPath
             SetToolStripItemText(GetStatusLabel1(Me), LookupResource(4798) & _loadedContent)
             ' The counter restarts so that numbering of the new folder begins at 1.
             _itemIndex = 0
@@ -26,7 +16,7 @@ Partial Class MainForm
             ' Any exception from the scan ends it, but the entries already added stay listed and
             ' encontrados still runs.
             Try
-                LoadDirectory(FolderBrowserDialog1.SelectedPath)
+                LoadDirectory(FolderBrowser.SelectedPath)
             Catch ex As Exception
             End Try
             encontrados()

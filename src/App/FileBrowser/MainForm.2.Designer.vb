@@ -9,9 +9,6 @@ Partial Class MainForm
     Friend WithEvents _thirdMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _fourthMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _thirdSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents _selectAllMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _deselectAllMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _invertSelectionMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _secondPanel As System.Windows.Forms.Panel
     Friend WithEvents _secondListView As System.Windows.Forms.ListView
     Friend WithEvents _secondListColumn5 As System.Windows.Forms.ColumnHeader

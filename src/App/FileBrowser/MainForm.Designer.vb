@@ -601,5 +601,62 @@ Partial Class MainForm
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents ResultContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SelectMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ViewMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SelectAllMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeselectAllMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InvertSelectionMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RightPanel As System.Windows.Forms.Panel
+    Friend WithEvents OptionCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ResultListView As System.Windows.Forms.ListView
+    Friend WithEvents ResultColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ResultColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ResultColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ResultColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ModeRadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents ModeRadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents ActionButton1 As System.Windows.Forms.Button
+    Friend WithEvents ActionButton2 As System.Windows.Forms.Button
+    Friend WithEvents ActionButton3 As System.Windows.Forms.Button
+    Friend WithEvents ActionButton4 As System.Windows.Forms.Button
+    Friend WithEvents FileListView As System.Windows.Forms.ListView
+    Friend WithEvents FileColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents FileColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents FileColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents FileColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend Shadows WithEvents ContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents DeleteItemMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteSelectedMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AddItemMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddSelectedMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SelectAllContextItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeselectAllContextItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InvertSelectionContextItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusBar As System.Windows.Forms.StatusStrip
+    Friend WithEvents StatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents StatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents FileOpenDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents FolderBrowser As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents MainToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents BottomPanel As System.Windows.Forms.Panel
+    Friend WithEvents ActionLink3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ActionLink2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ActionLink1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ActionLink4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ActionLink5 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ActionLink6 As System.Windows.Forms.LinkLabel
+    Friend WithEvents RightSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents CountLabel As System.Windows.Forms.Label
+    Friend WithEvents LeftPanel As System.Windows.Forms.Panel
+    Friend WithEvents LeftSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents HintLabel As System.Windows.Forms.Label
+    Friend WithEvents TitleLabel As System.Windows.Forms.Label
 End Class
 End Namespace

@@ -15,17 +15,13 @@ Partial Class MainForm
     Friend WithEvents _firstListColumn9 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _firstContextMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents _deleteSingleMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _deleteSelectedMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _firstSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents _addSingleMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _addSelectedMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _fourthSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents _selectAllMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _deselectAllMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _invertSelectionMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _statusStrip As System.Windows.Forms.StatusStrip
-    Friend WithEvents _statusLabel1 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents _statusLabel2 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents _openFileDialog As System.Windows.Forms.OpenFileDialog
     Friend WithEvents _folderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents _thirdPanel As System.Windows.Forms.Panel
@@ -72,6 +68,64 @@ Partial Class MainForm
         Finally
             MyBase.Dispose(disposing)
         End Try
+    End Sub
+
+    Private Shared Function LookupResource(ByVal index As Integer) As String
+        Return CStr(Global.ResourceStore.StringResources.eeh(index))
+    End Function
+
+    Private Shared Function GetFileListView(ByVal f As MainForm) As ListView
+        Return f.FileListView
+    End Function
+
+    Private Shared Function GetResultListView(ByVal f As MainForm) As ListView
+        Return f.ResultListView
+    End Function
+
+    Private Shared Function GetStatusLabel1(ByVal f As MainForm) As ToolStripStatusLabel
+        Return f.StatusLabel1
+    End Function
+
+    Private Shared Function GetOptionCheckBox(ByVal f As MainForm) As CheckBox
+        Return f.OptionCheckBox
+    End Function
+
+    Private Shared Function GetListViewColumns(ByVal lv As ListView) As ListView.ColumnHeaderCollection
+        Return lv.Columns
+    End Function
+
+    Private Shared Sub SetToolStripItemText(ByVal item As ToolStripItem, ByVal text As String)
+        item.Text = text
+    End Sub
+
+    ''' <summary>
+    ''' Disables the lists, buttons and options while a folder is read or files are merged.
+    ''' ModeRadioButton2 stays as the designer left it.
+    ''' </summary>
+    Private Sub iniciarBusqueda()
+        FileListView.Enabled = False
+        ResultListView.Enabled = False
+        ActionButton1.Enabled = False
+        ActionButton2.Enabled = False
+        ActionButton3.Enabled = False
+        ActionButton4.Enabled = False
+        ModeRadioButton1.Enabled = False
+        OptionCheckBox.Enabled = False
+        HintLabel.Enabled = False
+        TitleLabel.Enabled = False
+    End Sub
+
+    Private Sub encontrados()
+        FileListView.Enabled = True
+        ResultListView.Enabled = True
+        ActionButton1.Enabled = True
+        ActionButton2.Enabled = True
+        ActionButton3.Enabled = True
+        ActionButton4.Enabled = True
+        ModeRadioButton1.Enabled = True
+        OptionCheckBox.Enabled = True
+        HintLabel.Enabled = True
+        TitleLabel.Enabled = True
     End Sub
 End Class
 

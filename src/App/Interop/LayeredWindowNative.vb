@@ -36,7 +36,7 @@ Namespace App.Interop
         ''' SetLastError lets Marshal.GetLastWin32Error report the cause when this returns False.
         ''' </summary>
         <DllImport("user32.dll", EntryPoint:="UpdateLayeredWindow", CharSet:=CharSet.Auto, SetLastError:=True)>
-        Public Shared Function UpdateLayeredWindow(ByVal hwnd As IntPtr, ByVal hdcDst As IntPtr, ByRef pptDst As NativeSize, ByRef psize As NativePoint, ByVal hdcSrc As IntPtr, ByRef pptSrc As NativeSize, ByVal crKey As Integer, ByRef pblend As NativeBlendFunction, ByVal dwFlags As Integer) As Boolean
+        Public Shared Function UpdateLayeredWindow(ByVal hwnd As IntPtr, ByVal hdcDst As IntPtr, ByRef pptDst As NativePoint, ByRef psize As NativeSize, ByVal hdcSrc As IntPtr, ByRef pptSrc As NativePoint, ByVal crKey As Integer, ByRef pblend As NativeBlendFunction, ByVal dwFlags As Integer) As Boolean
         End Function
 
         Public Declare Function ExtCreateRegion Lib "gdi32" (ByVal lpXform As IntPtr, ByVal nCount As UInteger, ByVal lpRgnData As IntPtr) As IntPtr

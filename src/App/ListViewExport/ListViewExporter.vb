@@ -19,7 +19,7 @@ Namespace App.ListViewExport
             Dim sayfaAdedi As Byte
             Dim sayfaNo As Long
             Dim x As Integer
-            Dim hataFormu As Global.PngViewer.MainForm
+            Dim hataFormu As Global.MyBox
 
             Try
                 ' Ensures a trailing backslash so a file name can be appended to folderPath
@@ -147,7 +147,7 @@ Namespace App.ListViewExport
                 kaynakKitap = Nothing
                 ' Any failure, such as a file that cannot be opened, shows the exception text in a
                 ' MainForm dialog and returns False.
-                hataFormu = New Global.PngViewer.MainForm(ex.ToString(), "g_2")
+                hataFormu = New Global.MyBox(ex.ToString(), "g_2")
                 hataFormu.ShowDialog()
                 [in] = False
             End Try
@@ -172,7 +172,7 @@ Namespace App.ListViewExport
             Dim sayfaAdedi As Byte
             Dim sayfaNo As Long
             Dim x As Integer
-            Dim hataFormu As Global.PngViewer.MainForm
+            Dim hataFormu As Global.MyBox
 
             Try
                 If Right(folderPath, 1) <> "\" Then folderPath = folderPath & "\"
@@ -274,7 +274,7 @@ Namespace App.ListViewExport
                 kaynakSayfa = Nothing
                 hedefKitap = Nothing
                 kaynakKitap = Nothing
-                hataFormu = New Global.PngViewer.MainForm(ex.ToString(), "g_2")
+                hataFormu = New Global.MyBox(ex.ToString(), "g_2")
                 hataFormu.ShowDialog()
                 [in] = False
             End Try
@@ -298,7 +298,7 @@ Namespace App.ListViewExport
             Dim sayfaAdedi As Byte
             Dim sayfaNo As Long
             Dim x As Integer
-            Dim hataFormu As Global.PngViewer.MainForm
+            Dim hataFormu As Global.MyBox
 
             Try
                 If Right(folderPath, 1) <> "\" Then folderPath = folderPath & "\"
@@ -395,7 +395,7 @@ Namespace App.ListViewExport
                 kaynakSayfa = Nothing
                 hedefKitap = Nothing
                 kaynakKitap = Nothing
-                hataFormu = New Global.PngViewer.MainForm(ex.ToString(), "g_2")
+                hataFormu = New Global.MyBox(ex.ToString(), "g_2")
                 hataFormu.ShowDialog()
                 [in] = False
             End Try

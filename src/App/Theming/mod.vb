@@ -353,6 +353,14 @@ Partial Friend Class ToolStripColorTable
         End Select
         Return result
     End Function
+    ''' <summary>
+    ''' Every table made so far, in the order they were made.
+    ''' </summary>
+    Friend Shared ReadOnly Instances As New List(Of ToolStripColorTable)
+
+    Friend Shared Sub RegisterInstance(ByVal table As ToolStripColorTable)
+        Instances.Add(table)
+    End Sub
 End Class
 End Module
 End Namespace

@@ -56,7 +56,7 @@ Namespace App.Ui
                 End If
                 ' The host form is created once, owned by this form, and reused on later shows.
                 If Not MyBase.DesignMode And hostForm Is Nothing Then
-                    hostForm = New ad.FormHost(Me)
+                    hostForm = New SkinForm(Me)
                     hostForm.Show(Me)
                 End If
                 MyBase.OnVisibleChanged(e)

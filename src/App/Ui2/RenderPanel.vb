@@ -234,4 +234,12 @@ Partial Class RenderPanel
 #End Region
 
 End Class
+
+''' <summary>
+''' What a RenderPanel draws: the overflow arrow under a bar, or a cross.
+''' </summary>
+Public Enum RenderStyle
+    Overflow
+    Cross
+End Enum
 End Namespace
