@@ -148,7 +148,9 @@ Class SkinForm
             pblend.SourceConstantAlpha = Byte.Parse("255")
             pblend.AlphaFormat = 1
             pblend.BlendFlags = 0
-            Win32.UpdateLayeredWindow(Me.Handle, dc, destination, size, windowDC, poin, 0, pblend, 2)
+            ' A layered window shows only what this call gives it; SetVisibleCore keeps the
+            ' shadow hidden while it has nothing (the Windows-DLL stand-in answers 0).
+            Me.hasContent = Win32.UpdateLayeredWindow(Me.Handle, dc, destination, size, windowDC, poin, 0, pblend, 2)
         Finally
             ' Order matters here: deselect the bitmap before deleting it, then release the screen
             ' DC and delete the memory DC.
@@ -162,8 +164,13 @@ Class SkinForm
     End Sub
 
 
+    Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
+        MyBase.SetVisibleCore(value And Me.hasContent)
+    End Sub
+
     ' Fields
     Private mainForm As Object
+    Private hasContent As Boolean
 
 
     Friend Class WindowStyleHelper
