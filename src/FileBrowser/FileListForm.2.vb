@@ -126,7 +126,7 @@ Partial Friend Class FileListForm
 
     End Sub
 
-    Private Sub OnSecondaryColumnWidthChanging(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs)
+    Private Sub OnSecondaryColumnWidthChanging(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles ListView2.ColumnWidthChanging
 
         e.NewWidth = ListView2.Columns(e.ColumnIndex).Width
 
@@ -134,7 +134,7 @@ Partial Friend Class FileListForm
 
     End Sub
 
-    Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel1.LinkClicked, SelectAllMenuItem1.Click
 
         Dim i As Integer
         Dim liv As Integer
@@ -150,7 +150,7 @@ Partial Friend Class FileListForm
     End Sub
 
 
-    Private Sub DeselectAllItems(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub DeselectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel2.LinkClicked, DeselectAllMenuItem1.Click
 
         Dim i As Integer
 
@@ -162,7 +162,7 @@ Partial Friend Class FileListForm
 
     End Sub
 
-    Private Sub InvertSelection(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub InvertSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel3.LinkClicked, InvertSelectionMenuItem1.Click
 
         Dim i As Integer
         Dim liv As Integer

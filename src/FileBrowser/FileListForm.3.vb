@@ -7,7 +7,7 @@ Namespace FileBrowser
         ''' stays empty, column 1 holds its position in ListView1, and columns 2 to 4 are copied
         ''' from the source.
         ''' </summary>
-        Private Sub RebuildListView(sender As Object, e As EventArgs)
+        Private Sub RebuildListView(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
             If ListView2.SelectedItems.Count <> 0 Then
                 Dim item As New ListViewItem
                 item.SubItems.Add(CStr(ListView1.Items.Count + 1))
@@ -45,7 +45,7 @@ Namespace FileBrowser
         ''' Copies every checked row of ListView2 to the end of ListView1 in list order, then
         ''' removes the checked rows and renumbers what remains.
         ''' </summary>
-        Private Sub SyncListViewRows(sender As Object, e As EventArgs)
+        Private Sub SyncListViewRows(sender As Object, e As EventArgs) Handles Button3.Click, ToolStripMenuItem4.Click
             For i As Integer = 0 To ListView2.Items.Count - 1
                 If ListView2.Items(i).Checked Then
                     Dim item As New ListViewItem
@@ -86,7 +86,7 @@ Namespace FileBrowser
         ''' <summary>
         ''' Mirror of SyncListViewRows, moving checked rows from ListView1 to ListView2.
         ''' </summary>
-        Private Sub PopulateListViewRows(sender As Object, e As EventArgs)
+        Private Sub PopulateListViewRows(sender As Object, e As EventArgs) Handles Button2.Click, ToolStripMenuItem8.Click
             For i As Integer = 0 To ListView1.Items.Count - 1
                 If ListView1.Items(i).Checked Then
                     Dim item As New ListViewItem
@@ -122,7 +122,7 @@ Namespace FileBrowser
             Next
         End Sub
 
-        Private Sub RefreshToolbarState(sender As Object, e As EventArgs)
+        Private Sub RefreshToolbarState(sender As Object, e As EventArgs) Handles Button4.Click
             ResetCheckBoxes()
             ' Without registration, a list of more than five entries is refused before anything is
             ' processed. A list of exactly one entry, or an empty list, also gets only a message.
@@ -253,6 +253,92 @@ Namespace FileBrowser
                 CheckBox1.Enabled = True
                 CheckBox3.Enabled = True
             End If
+        End Sub
+
+        ''' <summary>
+        ''' The list whose context menu holds this menu item.
+        ''' </summary>
+        Private Function MenuList(sender As Object) As ListView
+            If CType(sender, ToolStripItem).Owner Is ContextMenuStrip1 Then
+                Return ListView1
+            End If
+            Return ListView2
+        End Function
+
+        ''' <summary>
+        ''' Rewrites column 1 as 1, 2, 3 and so on. Rows without that column are skipped.
+        ''' </summary>
+        Private Shared Sub Renumber(list As ListView)
+            For i As Integer = list.Items.Count - 1 To 0 Step -1
+                Try
+                    list.Items(i).SubItems(1).Text = CStr(i + 1)
+                Catch ex As Exception
+                End Try
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Removes only the first selected row of the menu's list, then renumbers it. With nothing
+        ''' selected the list is left as it is.
+        ''' </summary>
+        Private Sub RemoveSelectedRow(sender As Object, e As EventArgs) Handles ToolStripMenuItem5.Click, ToolStripMenuItem1.Click
+            Dim list As ListView = MenuList(sender)
+            If list.SelectedItems.Count <> 0 Then
+                list.SelectedItems(0).Remove()
+                Renumber(list)
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' Removes every checked row of the menu's list, from the end, then renumbers it.
+        ''' </summary>
+        Private Sub RemoveCheckedRows(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click, ToolStripMenuItem2.Click
+            Dim list As ListView = MenuList(sender)
+            For i As Integer = list.Items.Count - 1 To 0 Step -1
+                If list.Items(i).Checked Then
+                    list.Items(i).Remove()
+                End If
+            Next
+            Renumber(list)
+        End Sub
+
+        ''' <summary>
+        ''' Mirror of RebuildListView: moves the first selected row of ListView1 to the end of
+        ''' ListView2.
+        ''' </summary>
+        Private Sub MoveSelectedRow(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
+            If ListView1.SelectedItems.Count <> 0 Then
+                Dim item As New ListViewItem
+                item.SubItems.Add(CStr(ListView2.Items.Count + 1))
+                For column As Integer = 2 To 4
+                    Try
+                        item.SubItems.Add(ListView1.SelectedItems(0).SubItems(column).Text)
+                    Catch ex As Exception
+                        item.SubItems.Add("")
+                    End Try
+                Next
+                ListView2.Items.Add(item)
+                ListView1.SelectedItems(0).Remove()
+                Renumber(ListView1)
+            End If
+        End Sub
+
+        Private Sub SelectAllResults(sender As Object, e As EventArgs) Handles LinkLabel4.LinkClicked, SelectAllMenuItem.Click
+            For i As Integer = 0 To ListView2.Items.Count - 1
+                ListView2.Items(i).Checked = True
+            Next
+        End Sub
+
+        Private Sub DeselectAllResults(sender As Object, e As EventArgs) Handles LinkLabel5.LinkClicked, DeselectAllMenuItem.Click
+            For i As Integer = 0 To ListView2.Items.Count - 1
+                ListView2.Items(i).Checked = False
+            Next
+        End Sub
+
+        Private Sub InvertResultSelection(sender As Object, e As EventArgs) Handles LinkLabel6.LinkClicked, InvertSelectionMenuItem.Click
+            For i As Integer = 0 To ListView2.Items.Count - 1
+                ListView2.Items(i).Checked = Not ListView2.Items(i).Checked
+            Next
         End Sub
 
     End Class
