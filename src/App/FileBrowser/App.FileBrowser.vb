@@ -5,7 +5,7 @@ Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub OnSaveClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActionButton1.Click
         If FolderBrowser.ShowDialog() = Windows.Forms.DialogResult.OK Then
             GetFileListView(Me).Items.Clear()
             _loadedContent = FolderBrowser.SelectedPath
@@ -72,19 +72,19 @@ Partial Class MainForm
         End If
     End Sub
 
-    Private Sub OnColumnWidthChanging(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs)
+    Private Sub OnColumnWidthChanging(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles FileListView.ColumnWidthChanging
         ' The column keeps its current width and the change is cancelled, so the user cannot
         ' resize these columns.
         e.NewWidth = GetListViewColumns(GetFileListView(Me)).Item(e.ColumnIndex).Width
         e.Cancel = True
     End Sub
 
-    Private Sub OnDetailsColumnWidthChanging(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs)
+    Private Sub OnDetailsColumnWidthChanging(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles ResultListView.ColumnWidthChanging
         e.NewWidth = GetListViewColumns(GetResultListView(Me)).Item(e.ColumnIndex).Width
         e.Cancel = True
     End Sub
 
-    Private Sub OnSelectAllLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub OnSelectAllLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles ActionLink1.LinkClicked
         Dim i As Integer = 0
         Dim total As Integer = GetFileListView(Me).Items.Count - 1
         While i <= total
@@ -93,7 +93,7 @@ Partial Class MainForm
         End While
     End Sub
 
-    Private Sub OnClearSelectionLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub OnClearSelectionLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles ActionLink2.LinkClicked
         Dim i As Integer = 0
         Dim total As Integer = GetFileListView(Me).Items.Count - 1
         While i <= total
@@ -102,7 +102,7 @@ Partial Class MainForm
         End While
     End Sub
 
-    Private Sub OnInvertSelectionLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub OnInvertSelectionLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles ActionLink3.LinkClicked
         Dim i As Integer = 0
         Dim total As Integer = GetFileListView(Me).Items.Count - 1
         While i <= total
@@ -116,7 +116,7 @@ Partial Class MainForm
 
     End Sub
 
-    Private Sub PopulateListView(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PopulateListView(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButton2.Click, AddSelectedMenuItem.Click
         Dim item As ListViewItem
         Dim iob As Integer = 0
         Dim bol As Integer = GetFileListView(Me).Items.Count - 1
@@ -169,6 +169,40 @@ Partial Class MainForm
 
     End Sub
 
+
+    ''' <summary>
+    ''' Merges the files of the result list side by side, each file's columns to the right of the
+    ''' last, as FileListForm.RefreshToolbarState merges by row: the same notices and the same
+    ''' limit while unregistered, and the controls enabled again on every path.
+    ''' </summary>
+    Private Sub OnMergeClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButton4.Click
+        iniciarBusqueda()
+        If Not RegistryAccess.RegistryHelper._initialized And GetResultListView(Me).Items.Count > 5 Then
+            Dim limitMessage As New MyBox("", "")
+            limitMessage.ShowDialog()
+        ElseIf GetResultListView(Me).Items.Count > 0 Then
+            If GetResultListView(Me).Items.Count = 1 Then
+                Dim singleMessage As New MyBox("", "")
+                singleMessage.ShowDialog()
+            Else
+                For i As Integer = GetResultListView(Me).Items.Count - 1 To 0 Step -1
+                    GetResultListView(Me).Items(i).Checked = False
+                Next
+                If ModeRadioButton1.Checked Then
+                    Dim exporter As New App.ListViewExport.ListViewExporter
+                    If exporter.ExportListViewSilently(GetResultListView(Me), _loadedContent, StatusLabel2, 1) Then
+                        Me.Focus()
+                        Dim doneMessage As New MyBox("", "")
+                        doneMessage.ShowDialog()
+                    End If
+                End If
+            End If
+        Else
+            Dim emptyMessage As New MyBox("", "")
+            emptyMessage.ShowDialog()
+        End If
+        encontrados()
+    End Sub
 
 End Class
 End Namespace

@@ -5,7 +5,7 @@ Partial Class MainForm
     ''' <summary>
     ''' Moves every checked result row to the end of the file list, then renumbers the result list.
     ''' </summary>
-    Private Sub RebuildListView(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RebuildListView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActionButton3.Click, ToolsMenuItem.Click
         Dim newItem As ListViewItem
 
         For x As Integer = 0 To GetResultListView(Me).Items.Count - 1
@@ -57,61 +57,61 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub SelectAllOnLinkClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub SelectAllOnLinkClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles ActionLink6.LinkClicked
         For x As Integer = 0 To GetResultListView(Me).Items.Count - 1
             GetResultListView(Me).Items(x).Checked = True
         Next
     End Sub
 
-    Private Sub DeselectAllOnLinkClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub DeselectAllOnLinkClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles ActionLink5.LinkClicked
         For x As Integer = 0 To GetResultListView(Me).Items.Count - 1
             GetResultListView(Me).Items(x).Checked = False
         Next
     End Sub
 
-    Private Sub InvertSelectionOnLinkClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub InvertSelectionOnLinkClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles ActionLink4.LinkClicked
         For x As Integer = 0 To GetResultListView(Me).Items.Count - 1
             GetResultListView(Me).Items(x).Checked = Not GetResultListView(Me).Items(x).Checked
         Next
     End Sub
 
-    Private Sub SelectAllEntries(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SelectAllEntries(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectAllContextItem.Click
         For x As Integer = 0 To GetFileListView(Me).Items.Count - 1
             GetFileListView(Me).Items(x).Checked = True
         Next
     End Sub
 
-    Private Sub DeselectAllEntries(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DeselectAllEntries(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeselectAllContextItem.Click
         For x As Integer = 0 To GetFileListView(Me).Items.Count - 1
             GetFileListView(Me).Items(x).Checked = False
         Next
     End Sub
 
-    Private Sub InvertEntrySelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub InvertEntrySelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InvertSelectionContextItem.Click
         For x As Integer = 0 To GetFileListView(Me).Items.Count - 1
             GetFileListView(Me).Items(x).Checked = Not GetFileListView(Me).Items(x).Checked
         Next
     End Sub
 
-    Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectAllMenuItem.Click
         For x As Integer = 0 To GetResultListView(Me).Items.Count - 1
             GetResultListView(Me).Items(x).Checked = True
         Next
     End Sub
 
-    Private Sub DeselectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DeselectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeselectAllMenuItem.Click
         For x As Integer = 0 To GetResultListView(Me).Items.Count - 1
             GetResultListView(Me).Items(x).Checked = False
         Next
     End Sub
 
-    Private Sub InvertItemSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub InvertItemSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InvertSelectionMenuItem.Click
         For x As Integer = 0 To GetResultListView(Me).Items.Count - 1
             GetResultListView(Me).Items(x).Checked = Not GetResultListView(Me).Items(x).Checked
         Next
     End Sub
 
-    Private Sub ValidateRows(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ValidateRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteItemMenuItem.Click
         ' With nothing selected, the list is left unchanged and not renumbered.
         Dim hasSelection As Boolean = GetFileListView(Me).SelectedItems.Count <> 0
         If Not hasSelection Then
@@ -129,7 +129,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub RemoveSelectedRows(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RemoveSelectedRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteSelectedMenuItem.Click
         ' The loop runs backwards so removing a checked row does not skip the row after it.
         For x As Integer = GetFileListView(Me).Items.Count - 1 To 0 Step -1
             If GetFileListView(Me).Items(x).Checked Then
@@ -145,7 +145,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub ExportRowsToList(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportRowsToList(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddItemMenuItem.Click
         Dim newItem As ListViewItem
         Dim hasSelection As Boolean = GetFileListView(Me).SelectedItems.Count <> 0
         If Not hasSelection Then
@@ -184,7 +184,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub RemoveEmptyRows(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RemoveEmptyRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectMenuItem.Click
         Dim hasSelection As Boolean = GetResultListView(Me).SelectedItems.Count <> 0
         If Not hasSelection Then
             Exit Sub
@@ -200,7 +200,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub DeleteItemsInRange(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DeleteItemsInRange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditMenuItem.Click
         ' The loop runs backwards so removing a checked row does not skip the row after it.
         For x As Integer = GetResultListView(Me).Items.Count - 1 To 0 Step -1
             If GetResultListView(Me).Items(x).Checked Then
@@ -216,7 +216,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub ExportAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewMenuItem.Click
         Dim newItem As ListViewItem
         Dim hasSelection As Boolean = GetResultListView(Me).SelectedItems.Count <> 0
         If Not hasSelection Then
