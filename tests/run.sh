@@ -5,7 +5,7 @@ set -eu
 cd "$(dirname "$0")"
 dotnet build Tests.vbproj -nologo -v quiet
 console="${NUGET_PACKAGES:-$HOME/.nuget/packages}/nunit.consolerunner/3.16.3/tools/nunit3-console.exe"
-run=(mono "$console" bin/Debug/net48/Tests.dll --workers=0 --noresult "$@")
+run=(mono "$console" bin/Debug/net48/Tests.dll --workers=0 --inprocess --noresult "$@")
 export MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}"); fi
 status=0
