@@ -49,6 +49,7 @@ Public Class WindowTests
         Assert.That(tabs.SelectedItem, [Is].SameAs(form.c1))
         Assert.That(form.c1.Visible And Not form.c2.Visible, [Is].True)
         Assert.That(changes, [Is].EqualTo(1))
+        Assert.That(form.mergeByRow.ContainsFocus, [Is].True, "Form1's handler focuses the page's form")
         Raise(tabs, "OnMouseClick", LeftClickAt(second.X + 5, second.Y + 5))
         Assert.That(changes, [Is].EqualTo(1), "a click on the selected tab changes nothing")
     End Sub
