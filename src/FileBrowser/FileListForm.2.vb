@@ -95,10 +95,6 @@ Partial Friend Class FileListForm
                 Application.DoEvents()
             Next
 
-            For Each fi In di.GetFiles("")
-                AddListItem(fi.FullName)
-            Next
-
             If CheckBox2.Checked Then
 
                 ' Recurses once per subfolder, as deep as the tree goes, and only while CheckBox2
