@@ -38,7 +38,7 @@ Friend Module Harness
     ''' Calls a control's protected On... method, as the window system would on a mouse event.
     ''' </summary>
     Friend Sub Raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
     End Sub
 
     Friend Function LeftClickAt(ByVal x As Integer, ByVal y As Integer) As MouseEventArgs

@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ''' <summary>
 ''' Job 7: the merge-by-row tab (FileBrowser.FileListForm) as Form1 holds it, its row tab clicked
@@ -205,17 +204,12 @@ Public Class RowTabTests
 End Class
 
 ''' <summary>
-''' What the tab tests share: the lists as text, protected event raisers of the controls that
-''' Harness.Raise (Control's own) does not reach, and workbooks as text.
+''' What the tab tests share: the lists as text, clicks on links, and workbooks as text.
 ''' </summary>
 Friend Module TabTestHelpers
 
-    Friend Sub Fire(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
-    End Sub
-
     Friend Sub ClickLink(ByVal link As LinkLabel)
-        Fire(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
+        Raise(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
     End Sub
 
     ''' <summary>
@@ -224,7 +218,7 @@ Friend Module TabTestHelpers
     Friend Function Resizes(ByVal list As ListView) As Boolean
         Dim width As Integer = list.Columns(2).Width
         Dim e As New ColumnWidthChangingEventArgs(2, width + 40)
-        Fire(list, "OnColumnWidthChanging", e)
+        Raise(list, "OnColumnWidthChanging", e)
         Return Not e.Cancel Or e.NewWidth <> width
     End Function
 
