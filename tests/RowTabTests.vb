@@ -1,4 +1,3 @@
-
 ''' <summary>
 ''' Job 7: the merge-by-row tab (FileBrowser.FileListForm) as Form1 holds it, its row tab clicked
 ''' first as a user would.
