@@ -140,12 +140,12 @@ a9:
     Private Function Check(ByVal num As String) As Boolean
         Try
             Dim passwords As String = ""
-            ' Only the first 17 characters of the decrypted value are used. After key54 they are
+            ' Only the first 17 characters of the decrypted value are used. After RegistryHelper.dti they are
             ' cut to 10 to compare with id.
             passwords = Strings.Mid(Decrypt(num), 1, 17)
 
             Dim id As String = ""
-            ' An ID in config.ini takes precedence over GetNum.
+            ' An ID in config.ini takes precedence over RegistryHelper.ReadRegistryValue.
             id = IniInterop.IniFileApi.ReflectString(Application.StartupPath & "/config.ini", "Setting", "ID", "")
             If id = "" Or id Is Nothing Then
                 id = RegistryAccess.RegistryHelper.ReadRegistryValue()

@@ -123,18 +123,6 @@ Class TabControl
         Public Function Add(ByVal form As Form) As Control1
             Return owner.AddPage(form)
         End Function
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return owner.pages.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As Control1
-            Get
-                Return owner.pages(index)
-            End Get
-        End Property
     End Class
 End Class
 

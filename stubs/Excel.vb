@@ -2,7 +2,8 @@
 ' program that can't be had here. The program's exporters reach it through
 ' CreateObject("Excel.Application") and use it late-bound, so this library gives a class with
 ' that ProgId. It has only the members those exporters call, and does the work with NPOI:
-' workbooks are NPOI workbooks, and Copy/PasteSpecial copy cell values between them.
+' workbooks are NPOI workbooks, and Copy/PasteSpecial copy cell values and number formats
+' between them.
 Namespace ExcelStandIn
 
     <System.Runtime.InteropServices.ProgId("Excel.Application")>
@@ -22,16 +23,14 @@ Namespace ExcelStandIn
             End Get
         End Property
 
-        ' Forgets all workbooks and the copied range.
+        ' Forgets the copied range.
         Public Sub Quit()
-            _workbooks.Clear()
             CopiedRange = Nothing
         End Sub
     End Class
 
     Public Class Workbooks
         Private ReadOnly _app As Application
-        Private ReadOnly _list As New List(Of Workbook)
 
         Friend Sub New(ByVal app As Application)
             _app = app
@@ -41,34 +40,24 @@ Namespace ExcelStandIn
         Public Function Add() As Workbook
             Dim book As IWorkbook = New XSSFWorkbook()
             book.CreateSheet("Sheet1")
-            Return Track(New Workbook(_app, book))
+            Return New Workbook(_app, book)
         End Function
 
         ' Reads an .xls (HSSF) or .xlsx (XSSF) file; NPOI tells them apart by content.
         Public Function Open(ByVal path As String) As Workbook
             Using stream As New FileStream(path, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-                Return Track(New Workbook(_app, WorkbookFactory.Create(stream)))
+                Return New Workbook(_app, WorkbookFactory.Create(stream))
             End Using
         End Function
-
-        Private Function Track(ByVal book As Workbook) As Workbook
-            _list.Add(book)
-            Return book
-        End Function
-
-        Friend Sub Remove(ByVal book As Workbook)
-            _list.Remove(book)
-        End Sub
-
-        Friend Sub Clear()
-            _list.Clear()
-        End Sub
     End Class
 
     Public Class Workbook
         Friend ReadOnly App As Application
         Friend ReadOnly Book As IWorkbook
         Private ReadOnly _sheets As Sheets
+
+        ' The cell style made in Book for each number format pasted into it.
+        Friend ReadOnly Styles As New Dictionary(Of String, ICellStyle)
 
         Friend Sub New(ByVal app As Application, ByVal book As IWorkbook)
             Me.App = app
@@ -88,11 +77,14 @@ Namespace ExcelStandIn
             End Get
         End Property
 
-        ' Writes .xlsx for a path ending in .xlsx and .xls (HSSF) for any other path. When the
-        ' workbook is of the other kind, its sheets' cell values are copied into a new one first.
+        ' Writes .xlsx for a path ending in .xlsx and .xls (HSSF) for any other path; a path with
+        ' no extension gets .xlsx, as in Excel. When the workbook is of the other kind, its sheets'
+        ' cell values and number formats are copied into a new one first.
         Public Sub SaveAs(ByVal path As String)
+            If IO.Path.GetExtension(path) = "" Then path = path & ".xlsx"
             Dim asXlsx As Boolean = String.Equals(IO.Path.GetExtension(path), ".xlsx", StringComparison.OrdinalIgnoreCase)
             Dim output As IWorkbook = Book
+            Dim outputStyles As New Dictionary(Of String, ICellStyle)
             If asXlsx <> (TypeOf Book Is XSSFWorkbook) Then
                 If asXlsx Then output = New XSSFWorkbook() Else output = New HSSFWorkbook()
                 For i As Integer = 0 To Book.NumberOfSheets - 1
@@ -102,7 +94,7 @@ Namespace ExcelStandIn
                     While rows.MoveNext()
                         Dim row As IRow = rows.Current
                         For Each cell As ICell In row.Cells
-                            Range.CopyValue(cell, target, row.RowNum, cell.ColumnIndex)
+                            Range.CopyValue(cell, target, row.RowNum, cell.ColumnIndex, outputStyles)
                         Next
                     End While
                 Next
@@ -112,8 +104,8 @@ Namespace ExcelStandIn
             End Using
         End Sub
 
+        ' Nothing is held open.
         Public Sub Close()
-            App.Workbooks.Remove(Me)
         End Sub
     End Class
 
@@ -213,14 +205,11 @@ Namespace ExcelStandIn
     ' A block of cells, with 1-based row and column numbers. Rows and Columns give the same block
     ' counted by rows or by columns; otherwise Count counts cells.
     Public Class Range
-        Private Const xlPasteAll As Integer = -4104
-
         Friend ReadOnly Owner As Worksheet
         Friend ReadOnly FirstRow, FirstColumn, LastRow, LastColumn As Integer
         Private ReadOnly _countBy As String
 
         Friend Sub New(ByVal owner As Worksheet, ByVal firstRow As Integer, ByVal firstColumn As Integer, ByVal lastRow As Integer, ByVal lastColumn As Integer, Optional ByVal countBy As String = "")
-            If firstRow < 1 OrElse firstColumn < 1 Then Throw New ArgumentOutOfRangeException("row", "Row and column numbers start at 1.")
             Me.Owner = owner
             Me.FirstRow = firstRow
             Me.FirstColumn = firstColumn
@@ -259,12 +248,11 @@ Namespace ExcelStandIn
             Owner.Owner.App.CopiedRange = Me
         End Sub
 
-        ' Only xlPasteAll, and only cell values: writes the copied block with its top-left cell
-        ' here. Cells that are empty in the copied block are left empty here too.
+        ' As xlPasteAll (-4104), the one paste the callers ask for: writes the copied block's cell
+        ' values and number formats with its top-left cell here. Cells that are empty in the
+        ' copied block are left empty here too.
         Public Sub PasteSpecial(ByVal paste As Integer)
-            If paste <> xlPasteAll Then Throw New NotSupportedException("Only xlPasteAll (-4104) is supported.")
             Dim copied As Range = Owner.Owner.App.CopiedRange
-            If copied Is Nothing Then Throw New InvalidOperationException("Nothing has been copied.")
             Dim source As ISheet = copied.Owner.Sheet
             Dim target As ISheet = Owner.Sheet
             For r As Integer = 0 To copied.LastRow - copied.FirstRow
@@ -272,14 +260,15 @@ Namespace ExcelStandIn
                 For c As Integer = 0 To copied.LastColumn - copied.FirstColumn
                     Dim cell As ICell = Nothing
                     If sourceRow IsNot Nothing Then cell = sourceRow.GetCell(copied.FirstColumn - 1 + c)
-                    CopyValue(cell, target, FirstRow - 1 + r, FirstColumn - 1 + c)
+                    CopyValue(cell, target, FirstRow - 1 + r, FirstColumn - 1 + c, Owner.Owner.Styles)
                 Next
             Next
         End Sub
 
-        ' Puts the value of cell (a formula's cached value) at 0-based row and column of target.
-        ' An empty cell clears the target cell.
-        Friend Shared Sub CopyValue(ByVal cell As ICell, ByVal target As ISheet, ByVal row As Integer, ByVal column As Integer)
+        ' Puts the value of cell (a formula's cached value) at 0-based row and column of target,
+        ' with its number format through the style that styles holds for it in target's workbook,
+        ' made there the first time. An empty cell clears the target cell.
+        Friend Shared Sub CopyValue(ByVal cell As ICell, ByVal target As ISheet, ByVal row As Integer, ByVal column As Integer, ByVal styles As Dictionary(Of String, ICellStyle))
             Dim type As CellType = CellType.Blank
             If cell IsNot Nothing Then type = cell.CellType
             If type = CellType.Formula Then type = cell.CachedFormulaResultType
@@ -300,6 +289,15 @@ Namespace ExcelStandIn
                 Case CellType.Error
                     targetCell.SetCellErrorValue(cell.ErrorCellValue)
             End Select
+            Dim format As String = cell.CellStyle.GetDataFormatString()
+            If format = "" OrElse format = "General" Then Return
+            Dim style As ICellStyle = Nothing
+            If Not styles.TryGetValue(format, style) Then
+                style = target.Workbook.CreateCellStyle()
+                style.DataFormat = target.Workbook.CreateDataFormat().GetFormat(format)
+                styles.Add(format, style)
+            End If
+            targetCell.CellStyle = style
         End Sub
     End Class
 

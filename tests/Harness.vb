@@ -86,7 +86,7 @@ Friend Module Harness
 
     ''' <summary>
     ''' Writes a workbook (.xls or .xlsx by the extension) whose sheets hold the given rows; a
-    ''' Double stays a number, anything else is written as text.
+    ''' Double stays a number, a Date is a number formatted yyyy-mm-dd, anything else is text.
     ''' </summary>
     Friend Function MakeWorkbook(ByVal file As String, ParamArray sheets As Object()()()) As String
         Dim book As IWorkbook = If(file.EndsWith(".xlsx"), CType(New NPOI.XSSF.UserModel.XSSFWorkbook(), IWorkbook), New NPOI.HSSF.UserModel.HSSFWorkbook())
@@ -97,6 +97,10 @@ Friend Module Harness
                 For c As Integer = 0 To sheets(s)(r).Length - 1
                     If TypeOf sheets(s)(r)(c) Is Double Then
                         row.CreateCell(c).SetCellValue(CDbl(sheets(s)(r)(c)))
+                    ElseIf TypeOf sheets(s)(r)(c) Is Date Then
+                        row.CreateCell(c).SetCellValue(CDate(sheets(s)(r)(c)))
+                        row.GetCell(c).CellStyle = book.CreateCellStyle()
+                        row.GetCell(c).CellStyle.DataFormat = book.CreateDataFormat().GetFormat("yyyy-mm-dd")
                     Else
                         row.CreateCell(c).SetCellValue(CStr(sheets(s)(r)(c)))
                     End If
@@ -110,8 +114,8 @@ Friend Module Harness
     End Function
 
     ''' <summary>
-    ''' Every sheet of a workbook as its name and rows of cell values (numbers as Double, text as
-    ''' String, empty cells as Nothing).
+    ''' Every sheet of a workbook as its name and rows of cell values (numbers as Double, dates as
+    ''' "2023-07-15 as " and their number format, text as String, empty cells as Nothing).
     ''' </summary>
     Friend Function ReadWorkbook(ByVal file As String) As List(Of KeyValuePair(Of String, List(Of List(Of Object))))
         Dim result As New List(Of KeyValuePair(Of String, List(Of List(Of Object))))
@@ -128,6 +132,8 @@ Friend Module Harness
                             Dim cell As ICell = row.GetCell(c)
                             If cell Is Nothing OrElse cell.CellType = CellType.Blank Then
                                 values.Add(Nothing)
+                            ElseIf cell.CellType = CellType.Numeric AndAlso DateUtil.IsCellDateFormatted(cell) Then
+                                values.Add(cell.DateCellValue.ToString("yyyy-MM-dd") & " as " & cell.CellStyle.GetDataFormatString())
                             ElseIf cell.CellType = CellType.Numeric Then
                                 values.Add(cell.NumericCellValue)
                             Else

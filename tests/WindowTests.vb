@@ -38,9 +38,9 @@ Public Class WindowTests
     <Test>
     Public Sub Job3_ColumnTabFirstAndAClickShowsTheRowTab()
         Dim tabs As TabControl = form.TabControl1
-        Assert.That(tabs.TabItems.Count, [Is].EqualTo(2))
-        Assert.That(tabs.TabItems(0).Form, [Is].SameAs(form.mergeByColumn))
-        Assert.That(tabs.TabItems(1).Form, [Is].SameAs(form.mergeByRow))
+        Assert.That(form.c2.Form, [Is].SameAs(form.mergeByColumn))
+        Assert.That(form.c1.Form, [Is].SameAs(form.mergeByRow))
+        Assert.That(tabs.Controls, [Is].EqualTo({form.c2, form.c1}))
         Assert.That(form.c1.Visible, [Is].False)
         Dim changes As Integer = 0
         AddHandler tabs.SelectedItemChanged, Sub() changes += 1

@@ -146,7 +146,7 @@ Namespace App.ListViewExport
                 hedefKitap = Nothing
                 kaynakKitap = Nothing
                 ' Any failure, such as a file that cannot be opened, shows the exception text in a
-                ' MainForm dialog and returns False.
+                ' MyBox dialog and returns False.
                 hataFormu = New Global.MyBox(ex.ToString(), "g_2")
                 hataFormu.ShowDialog()
                 [in] = False
