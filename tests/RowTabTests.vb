@@ -71,7 +71,23 @@ Public Class RowTabTests
         tab.CheckBox2.Checked = False
         LoadFolder()
         Assert.That(Listed(tab.ListView1), [Is].EqualTo("1 a.xlsx"), "the list is cleared and numbered from 1 again")
+        For Each name As String In {"p", "q"}
+            MakeBooks(Directory.CreateDirectory(Path.Combine(folder, name)).FullName, name & ".xls")
+            chmod(Directory.CreateDirectory(Path.Combine(folder, name, "denied")).FullName, 0)
+        Next
+        tab.CheckBox2.Checked = True
+        ' Root reads every folder, so the scan runs as nobody, a user whom "denied" shuts out.
+        seteuid(65534)
+        Try
+            LoadFolder()
+        Finally
+            seteuid(0)
+        End Try
+        Assert.That((From item As ListViewItem In tab.ListView1.Items Select item.SubItems(2).Text), [Is].EquivalentTo({"a.xlsx", "b.xls", "p.xls", "q.xls"}), "a folder that denies access is passed over")
     End Sub
+
+    Private Declare Function chmod Lib "libc" (ByVal path As String, ByVal mode As Integer) As Integer
+    Private Declare Function seteuid Lib "libc" (ByVal uid As Integer) As Integer
 
     <Test>
     Public Sub Job7b_ButtonsMoveCheckedRowsAndLinksAndMenusMarkThem()

@@ -86,8 +86,8 @@ Partial Friend Class FileListForm
         Dim fi As IO.FileInfo
         Dim diar1 As IO.DirectoryInfo
 
-        ' Only DirectoryNotFoundException is caught here, so any other exception leaves the whole
-        ' walk and is swallowed by the caller; rows already added stay listed.
+        ' A folder that is gone or denies access is passed over. Any other exception leaves the
+        ' whole walk and is swallowed by the caller; rows already added stay listed.
         Try
 
             For Each fi In di.GetFiles("*.*")
@@ -107,6 +107,8 @@ Partial Friend Class FileListForm
             End If
 
         Catch E1 As System.IO.DirectoryNotFoundException
+
+        Catch E2 As System.UnauthorizedAccessException
 
         End Try
 

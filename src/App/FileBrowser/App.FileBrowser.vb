@@ -13,8 +13,8 @@ Partial Class MainForm
             ' The counter restarts so that numbering of the new folder begins at 1.
             _itemIndex = 0
             iniciarBusqueda()
-            ' Any exception from the scan ends it, but the entries already added stay listed and
-            ' encontrados still runs.
+            ' A folder that is gone or denies access is passed over; any other exception ends the
+            ' scan, but the entries already added stay listed and encontrados still runs.
             Try
                 LoadDirectory(FolderBrowser.SelectedPath)
             Catch ex As Exception
@@ -68,6 +68,7 @@ Partial Class MainForm
                     End While
                 End If
             Catch u As DirectoryNotFoundException
+            Catch u As UnauthorizedAccessException
             End Try
         End If
     End Sub
