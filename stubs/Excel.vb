@@ -13,6 +13,9 @@ Namespace ExcelStandIn
         ' The range last Copy()'d, which PasteSpecial writes out.
         Friend CopiedRange As Range
 
+        ' There are no prompts to show here.
+        Public Property DisplayAlerts As Boolean = True
+
         Public Sub New()
             _workbooks = New Workbooks(Me)
         End Sub
@@ -165,9 +168,11 @@ Namespace ExcelStandIn
             End Set
         End Property
 
-        ' From A1 to the last row and the last column that hold a value; A1 alone on an empty sheet.
+        ' From the first to the last row and column that hold a value; A1 alone on an empty sheet.
         Public ReadOnly Property UsedRange As Range
             Get
+                Dim firstRow As Integer = Integer.MaxValue
+                Dim firstColumn As Integer = Integer.MaxValue
                 Dim lastRow As Integer = 1
                 Dim lastColumn As Integer = 1
                 Dim rows As IEnumerator = Sheet.GetRowEnumerator()
@@ -175,12 +180,15 @@ Namespace ExcelStandIn
                     Dim row As IRow = rows.Current
                     For Each cell As ICell In row.Cells
                         If cell.CellType <> CellType.Blank Then
+                            firstRow = Math.Min(firstRow, row.RowNum + 1)
+                            firstColumn = Math.Min(firstColumn, cell.ColumnIndex + 1)
                             lastRow = Math.Max(lastRow, row.RowNum + 1)
                             lastColumn = Math.Max(lastColumn, cell.ColumnIndex + 1)
                         End If
                     Next
                 End While
-                Return New Range(Me, 1, 1, lastRow, lastColumn)
+                If firstRow = Integer.MaxValue Then Return New Range(Me, 1, 1, 1, 1)
+                Return New Range(Me, firstRow, firstColumn, lastRow, lastColumn)
             End Get
         End Property
 
@@ -217,6 +225,19 @@ Namespace ExcelStandIn
             Me.LastColumn = lastColumn
             _countBy = countBy
         End Sub
+
+        ' The number of its first row and of its first column.
+        Public ReadOnly Property Row As Integer
+            Get
+                Return FirstRow
+            End Get
+        End Property
+
+        Public ReadOnly Property Column As Integer
+            Get
+                Return FirstColumn
+            End Get
+        End Property
 
         Public ReadOnly Property Rows As Range
             Get

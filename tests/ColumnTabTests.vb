@@ -128,7 +128,7 @@ Public Class ColumnTabTests
 
     <Test>
     Public Sub Job8c_ActionButton4PutsEachFilesColumnsRightOfThePreviousFiles()
-        MakeWorkbook(Path.Combine(folder, "a.xlsx"), {New Object() {"item", "qty"}, New Object() {"pen", 2.0}, New Object() {"ink", 5.0}},
+        MakeWorkbook(Path.Combine(folder, "a.xlsx"), {New Object() {Nothing, "item", "qty"}, New Object() {Nothing, "pen", 2.0}, New Object() {Nothing, "ink", 5.0}},
                                                      {New Object() {"note"}, New Object() {"a2"}})
         MakeWorkbook(Path.Combine(folder, "b.xls"), {New Object() {"code", "price", "since"}, New Object() {"c1", 15.0, #7/15/2023#}})
         Place("a.xlsx", "b.xls")
@@ -140,7 +140,7 @@ Public Class ColumnTabTests
             Assert.That(answers.Seen.Count, [Is].EqualTo(2), "the save dialog, then the notice")
             Assert.That(answers.Notices(), [Is].EqualTo({""}), "done, and no error")
         End Using
-        Assert.That(Sheets(result), [Is].EqualTo({"Sheet1: item,qty,code,price,since / pen,2,c1,15,2023-07-15 as yyyy-mm-dd / ink,5"}))
+        Assert.That(Sheets(result), [Is].EqualTo({"Sheet1: ,item,qty,code,price,since / ,pen,2,c1,15,2023-07-15 as yyyy-mm-dd / ,ink,5"}))
         Assert.That(Marks(tab.ResultListView), [Is].EqualTo("xx"))
         Assert.That(tab.ActionButton4.Enabled And tab.ModeRadioButton1.Enabled And tab.ResultListView.Enabled, [Is].True)
     End Sub

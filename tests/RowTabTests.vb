@@ -139,10 +139,11 @@ Public Class RowTabTests
     End Sub
 
     ''' <summary>
-    ''' Each file: sheet S1 with a header row and data, sheet S2 with another header and data.
+    ''' Each file: sheet S1 with a header row and data (a.xlsx's from row 2), sheet S2 with another
+    ''' header and data.
     ''' </summary>
     Private Sub MakeTwoSheetBooks()
-        MakeWorkbook(Path.Combine(folder, "a.xlsx"), {New Object() {"item", "qty"}, New Object() {"pen", 2.0}, New Object() {"ink", 5.0}},
+        MakeWorkbook(Path.Combine(folder, "a.xlsx"), {New Object() {}, New Object() {"item", "qty"}, New Object() {"pen", 2.0}, New Object() {"ink", 5.0}},
                                                      {New Object() {"note"}, New Object() {"a2"}})
         MakeWorkbook(Path.Combine(folder, "b.xls"), {New Object() {"item", "qty"}, New Object() {"cap", 15.0, #7/15/2023#}},
                                                     {New Object() {"note"}, New Object() {"b2"}, New Object() {"b3"}})
@@ -152,8 +153,8 @@ Public Class RowTabTests
     <Test>
     Public Sub Job7c_ExcelModeStacksRows_SheetOneWithoutBoxes_EverySheetWithCheckBox1()
         MakeTwoSheetBooks()
-        Assert.That(Sheets(Merge(False, False, ".xlsx")), [Is].EqualTo({"Sheet1: item,qty / pen,2 / ink,5 / cap,15,2023-07-15 as yyyy-mm-dd"}))
-        Assert.That(Sheets(Merge(True, False, ".xls")), [Is].EqualTo({"Sheet1: item,qty / pen,2 / ink,5 / note / a2 / cap,15,2023-07-15 as yyyy-mm-dd / b2 / b3"}),
+        Assert.That(Sheets(Merge(False, False, ".xlsx")), [Is].EqualTo({"Sheet1:  / item,qty / pen,2 / ink,5 / cap,15,2023-07-15 as yyyy-mm-dd"}))
+        Assert.That(Sheets(Merge(True, False, ".xls")), [Is].EqualTo({"Sheet1:  / item,qty / pen,2 / ink,5 / note / a2 / cap,15,2023-07-15 as yyyy-mm-dd / b2 / b3"}),
                     "the first file keeps each sheet's first row, later files drop it")
         Assert.That(tab.Button4.Enabled And tab.CheckBox1.Enabled And tab.ListView2.Enabled, [Is].True)
     End Sub
@@ -161,8 +162,8 @@ Public Class RowTabTests
     <Test>
     Public Sub Job7c_ExcelModeGivesSheetsOfTheirOwn_FirstSheetsWithCheckBox3_EverySheetWithBoth()
         MakeTwoSheetBooks()
-        Assert.That(Sheets(Merge(False, True, ".xls")), [Is].EqualTo({"a(1): item,qty / pen,2 / ink,5", "b(2): item,qty / cap,15,2023-07-15 as yyyy-mm-dd", "Sheet1: "}))
-        Assert.That(Sheets(Merge(True, True, ".xlsx")), [Is].EqualTo({"a(1): item,qty / pen,2 / ink,5", "a(2): note / a2", "b(3): item,qty / cap,15,2023-07-15 as yyyy-mm-dd", "b(4): note / b2 / b3", "Sheet1: "}))
+        Assert.That(Sheets(Merge(False, True, ".xls")), [Is].EqualTo({"a(1):  / item,qty / pen,2 / ink,5", "b(2): item,qty / cap,15,2023-07-15 as yyyy-mm-dd", "Sheet1: "}))
+        Assert.That(Sheets(Merge(True, True, ".xlsx")), [Is].EqualTo({"a(1):  / item,qty / pen,2 / ink,5", "a(2): note / a2", "b(3): item,qty / cap,15,2023-07-15 as yyyy-mm-dd", "b(4): note / b2 / b3", "Sheet1: "}))
     End Sub
 
     <Test>

@@ -52,8 +52,8 @@ Namespace ListViewExport
                             sheetIndex = sheetIndex + 1
                             workbook.Sheets(sheetIndex).Name = IO.Path.GetFileNameWithoutExtension(filePath) & "(" & sheetIndex.ToString() & ")"
                             sheet = source.Sheets(i)
-                            rowCount = CLng(sheet.UsedRange.Rows.Count)
-                            columnCount = CLng(sheet.UsedRange.Columns.Count)
+                            rowCount = CLng(sheet.UsedRange.Row + sheet.UsedRange.Rows.Count - 1)
+                            columnCount = CLng(sheet.UsedRange.Column + sheet.UsedRange.Columns.Count - 1)
                             ' Excel only allows Select on a range of the active sheet, so the
                             ' source sheet is activated first.
                             sheet.Activate()
@@ -117,6 +117,11 @@ Namespace ListViewExport
                     Return False
                 End If
             Catch ex As Exception
+                ' Excel closes the workbooks unsaved and quits, so no hidden instance stays behind.
+                If excel IsNot Nothing Then
+                    excel.DisplayAlerts = False
+                    excel.Quit()
+                End If
                 columnCounts = Nothing
                 range = Nothing
                 sheet = Nothing
@@ -174,8 +179,8 @@ Namespace ListViewExport
                             sheetIndex = sheetIndex + 1
                             workbook.Sheets(sheetIndex).Name = IO.Path.GetFileNameWithoutExtension(filePath) & "(" & sheetIndex.ToString() & ")"
                             sheet = source.Sheets(i)
-                            rowCount = CLng(sheet.UsedRange.Rows.Count)
-                            columnCount = CLng(sheet.UsedRange.Columns.Count)
+                            rowCount = CLng(sheet.UsedRange.Row + sheet.UsedRange.Rows.Count - 1)
+                            columnCount = CLng(sheet.UsedRange.Column + sheet.UsedRange.Columns.Count - 1)
                             sheet.Activate()
                             range = sheet.Range(sheet.Cells(1, 1), sheet.Cells(rowCount, columnCount))
                             range.Select()
@@ -228,6 +233,11 @@ Namespace ListViewExport
                     Return False
                 End If
             Catch ex As Exception
+                ' Excel closes the workbooks unsaved and quits, so no hidden instance stays behind.
+                If excel IsNot Nothing Then
+                    excel.DisplayAlerts = False
+                    excel.Quit()
+                End If
                 columnCounts = Nothing
                 range = Nothing
                 sheet = Nothing
@@ -284,8 +294,9 @@ Namespace ListViewExport
                         copyCount = CByte(IIf(source.Sheets.Count < maxSheets, source.Sheets.Count, maxSheets))
                         For i = 1 To copyCount
                             sheet = source.Sheets(i)
-                            rowCount = CLng(sheet.UsedRange.Rows.Count)
-                            columnCount = CLng(sheet.UsedRange.Columns.Count)
+                            rowCount = CLng(sheet.UsedRange.Row + sheet.UsedRange.Rows.Count - 1)
+                            columnCount = CLng(sheet.UsedRange.Column + sheet.UsedRange.Columns.Count - 1)
+                            sheet.Activate()
                             range = sheet.Range(sheet.Cells(1, 1), sheet.Cells(rowCount, columnCount))
                             range.Select()
                             range.Copy()
@@ -293,7 +304,7 @@ Namespace ListViewExport
                             ' For example, if the first file fills columns 1 to 4 of sheet 1, the
                             ' next file pastes at column 5.
                             workbook.Sheets(i).Cells(1, columnCounts(i) + 1).PasteSpecial(-4104)
-                            columnCounts(i) = CInt(workbook.Sheets(i).UsedRange.Columns.Count)
+                            columnCounts(i) = CInt(workbook.Sheets(i).UsedRange.Column + workbook.Sheets(i).UsedRange.Columns.Count - 1)
                         Next
                         Clipboard.SetDataObject(DBNull.Value)
                         source.Close()
@@ -341,6 +352,11 @@ Namespace ListViewExport
                     Return False
                 End If
             Catch ex As Exception
+                ' Excel closes the workbooks unsaved and quits, so no hidden instance stays behind.
+                If excel IsNot Nothing Then
+                    excel.DisplayAlerts = False
+                    excel.Quit()
+                End If
                 columnCounts = Nothing
                 range = Nothing
                 sheet = Nothing

@@ -63,14 +63,13 @@ Namespace App.ListViewExport
 
                         For sayfaNo = 1 To sayfaAdedi
                             kaynakSayfa = kaynakKitap.Worksheets(sayfaNo)
-                            satirSayisi = kaynakSayfa.UsedRange.Rows.Count
-                            sutunSayisi = kaynakSayfa.UsedRange.Columns.Count
+                            satirSayisi = kaynakSayfa.UsedRange.Row + kaynakSayfa.UsedRange.Rows.Count - 1
+                            sutunSayisi = kaynakSayfa.UsedRange.Column + kaynakSayfa.UsedRange.Columns.Count - 1
                             ' Range.Select only works on the active sheet, so the sheet is
                             ' activated first.
                             kaynakSayfa.Activate()
                             ' Only the first file contributes its row 1, so the header appears
-                            ' once. The used row and column counts serve as the last cell, which
-                            ' assumes the data starts at A1.
+                            ' once. The used range's last row and column serve as the last cell.
                             If x = 0 Then
                                 kopyaAlani = kaynakSayfa.Range(kaynakSayfa.Cells(1, 1), kaynakSayfa.Cells(satirSayisi, sutunSayisi))
                             Else
@@ -82,7 +81,7 @@ Namespace App.ListViewExport
                             ' to 10, then file B with 8 rows pastes its rows 2 to 8 at row 11,
                             ' ending at 17.
                             hedefKitap.Worksheets(sayfaNo).Cells(doluSayilari(sayfaNo) + 1, 1).PasteSpecial(-4104)
-                            doluSayilari(sayfaNo) = hedefKitap.Worksheets(sayfaNo).UsedRange.Rows.Count
+                            doluSayilari(sayfaNo) = hedefKitap.Worksheets(sayfaNo).UsedRange.Row + hedefKitap.Worksheets(sayfaNo).UsedRange.Rows.Count - 1
                         Next
 
                         ' Replaces the copied range on the clipboard before its workbook is
@@ -140,6 +139,11 @@ Namespace App.ListViewExport
                     [in] = False
                 End If
             Catch ex As Exception
+                ' Excel closes the workbooks unsaved and quits, so no hidden instance stays behind.
+                If exceluygulama IsNot Nothing Then
+                    exceluygulama.DisplayAlerts = False
+                    exceluygulama.Quit()
+                End If
                 doluSayilari = Nothing
                 kopyaAlani = Nothing
                 kaynakSayfa = Nothing
@@ -204,8 +208,8 @@ Namespace App.ListViewExport
 
                         For sayfaNo = 1 To sayfaAdedi
                             kaynakSayfa = kaynakKitap.Worksheets(sayfaNo)
-                            satirSayisi = kaynakSayfa.UsedRange.Rows.Count
-                            sutunSayisi = kaynakSayfa.UsedRange.Columns.Count
+                            satirSayisi = kaynakSayfa.UsedRange.Row + kaynakSayfa.UsedRange.Rows.Count - 1
+                            sutunSayisi = kaynakSayfa.UsedRange.Column + kaynakSayfa.UsedRange.Columns.Count - 1
                             kaynakSayfa.Activate()
                             ' Every sheet of the first file keeps its row 1, and later files drop
                             ' it.
@@ -219,7 +223,7 @@ Namespace App.ListViewExport
                             ' Only slot 1 of doluSayilari is used, since all blocks go to the same
                             ' sheet.
                             hedefKitap.Worksheets(1).Cells(doluSayilari(1) + 1, 1).PasteSpecial(-4104)
-                            doluSayilari(1) = hedefKitap.Worksheets(1).UsedRange.Rows.Count
+                            doluSayilari(1) = hedefKitap.Worksheets(1).UsedRange.Row + hedefKitap.Worksheets(1).UsedRange.Rows.Count - 1
                         Next
 
                         Clipboard.SetDataObject(DBNull.Value)
@@ -269,6 +273,11 @@ Namespace App.ListViewExport
                     [in] = False
                 End If
             Catch ex As Exception
+                ' Excel closes the workbooks unsaved and quits, so no hidden instance stays behind.
+                If exceluygulama IsNot Nothing Then
+                    exceluygulama.DisplayAlerts = False
+                    exceluygulama.Quit()
+                End If
                 doluSayilari = Nothing
                 kopyaAlani = Nothing
                 kaynakSayfa = Nothing
@@ -328,10 +337,11 @@ Namespace App.ListViewExport
 
                         For sayfaNo = 1 To sayfaAdedi
                             kaynakSayfa = kaynakKitap.Worksheets(sayfaNo)
-                            satirSayisi = kaynakSayfa.UsedRange.Rows.Count
-                            sutunSayisi = kaynakSayfa.UsedRange.Columns.Count
+                            satirSayisi = kaynakSayfa.UsedRange.Row + kaynakSayfa.UsedRange.Rows.Count - 1
+                            sutunSayisi = kaynakSayfa.UsedRange.Column + kaynakSayfa.UsedRange.Columns.Count - 1
                             ' Always copies from row 1, since each block sits in its own columns
                             ' and keeps its own header.
+                            kaynakSayfa.Activate()
                             kopyaAlani = kaynakSayfa.Range(kaynakSayfa.Cells(1, 1), kaynakSayfa.Cells(satirSayisi, sutunSayisi))
                             kopyaAlani.Select()
                             kopyaAlani.Copy()
@@ -340,7 +350,7 @@ Namespace App.ListViewExport
                             hedefKitap.Worksheets(sayfaNo).Cells(1, doluSayilari(sayfaNo) + 1).PasteSpecial(-4104)
                             ' Tracks the last filled column rather than the last row, so the next
                             ' file starts just to its right.
-                            doluSayilari(sayfaNo) = hedefKitap.Worksheets(sayfaNo).UsedRange.Columns.Count
+                            doluSayilari(sayfaNo) = hedefKitap.Worksheets(sayfaNo).UsedRange.Column + hedefKitap.Worksheets(sayfaNo).UsedRange.Columns.Count - 1
                         Next
 
                         Clipboard.SetDataObject(DBNull.Value)
@@ -390,6 +400,11 @@ Namespace App.ListViewExport
                     [in] = False
                 End If
             Catch ex As Exception
+                ' Excel closes the workbooks unsaved and quits, so no hidden instance stays behind.
+                If exceluygulama IsNot Nothing Then
+                    exceluygulama.DisplayAlerts = False
+                    exceluygulama.Quit()
+                End If
                 doluSayilari = Nothing
                 kopyaAlani = Nothing
                 kaynakSayfa = Nothing
