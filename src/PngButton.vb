@@ -101,10 +101,8 @@ Class PngButton
     ''' </summary>
     Private Function CeckPosCurosr() As Boolean
         Dim pos As Point = Windows.Forms.Cursor.Position
-        ' Uses <= Width and <= Height, so a point one pixel past the right or bottom edge still
-        ' counts as inside.
-        If (pos.X - png_pos.X >= 0 And pos.X - png_pos.X <= Width) Then
-            If (pos.Y - png_pos.Y >= 0 And pos.Y - png_pos.Y <= Height) Then Return True
+        If (pos.X - png_pos.X >= 0 And pos.X - png_pos.X < Width) Then
+            If (pos.Y - png_pos.Y >= 0 And pos.Y - png_pos.Y < Height) Then Return True
             Return False
         Else
             Return False

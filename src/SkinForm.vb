@@ -160,6 +160,8 @@ Class SkinForm
             End If
             Win32.ReleaseDC(IntPtr.Zero, dc)
             Win32.DeleteDC(windowDC)
+            m_g.Dispose()
+            bitmap.Dispose()
         End Try
     End Sub
 

@@ -70,6 +70,7 @@ Class SkinMain
 
     Protected Overrides Sub OnClosing(ByVal e As CancelEventArgs)
         MyBase.OnClosing(e)
+        If e.Cancel Then Exit Sub
         If Not (Me.skinForm Is Nothing) Then
             Me.skinForm.Close()
         End If
@@ -100,6 +101,7 @@ Class SkinMain
     End Sub
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        MyBase.OnMouseDown(e)
         If Me.Movable Then
             Win32.ReleaseCapture()
             ' 274 is WM_SYSCOMMAND and 61457 (0xF011) is an SC_MOVE code, which starts a system
@@ -108,7 +110,6 @@ Class SkinMain
             ' The move loop takes the button release, so MouseUp is raised here instead.
             MyBase.OnMouseUp(e)
         End If
-        MyBase.OnMouseDown(e)
     End Sub
 
     Protected Overrides ReadOnly Property CreateParams As CreateParams

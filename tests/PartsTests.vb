@@ -95,6 +95,9 @@ Public Class PartsTests
             Assert.That(blend.Colors(1), [Is].EqualTo(blend.Colors(3)))
             Assert.That(blend.Colors(0).R, [Is].GreaterThan(blend.Colors(1).R))
             Assert.That(blend.Colors(1).R, [Is].GreaterThan(blend.Colors(2).R))
+            Using lower As LinearGradientBrush = App.Theming.ThemeHelpers.CreateGradientBrush(New Rectangle(0, 40, 10, 30), Color.White, Color.Black)
+                Assert.That(lower.InterpolationColors.Colors, [Is].EqualTo(blend.Colors), "a rectangle lower down gets the same tones")
+            End Using
         End Using
     End Sub
 

@@ -33,7 +33,22 @@ Public Class WindowTests
         form.Location = New Point(100, 120)
         form.Size = New Size(400, 300)
         Assert.That(shadow.Bounds, [Is].EqualTo(New Rectangle(95, 115, 410, 310)))
+        Assert.That(CloseIsCancelled(form), [Is].True, "a cancelled close keeps Form1 and its own shadow")
+        form.Location = New Point(60, 70)
+        Assert.That(form.OwnedForms(0).Location, [Is].EqualTo(New Point(55, 65)))
     End Sub
+
+    ''' <summary>
+    ''' Closes the form while a Closing handler cancels it: whether the form and the shadow that
+    ''' it owns are still there.
+    ''' </summary>
+    Private Function CloseIsCancelled(ByVal target As Form) As Boolean
+        Dim keepOpen As ComponentModel.CancelEventHandler = Sub(s, e) e.Cancel = True
+        AddHandler target.Closing, keepOpen
+        target.Close()
+        RemoveHandler target.Closing, keepOpen
+        Return target.Visible And target.OwnedForms.Length = 1 AndAlso Not target.OwnedForms(0).IsDisposed
+    End Function
 
     <Test>
     Public Sub Job3_ColumnTabFirstAndAClickShowsTheRowTab()
@@ -56,7 +71,11 @@ Public Class WindowTests
 
     <Test>
     Public Sub Job4_InstructionsCloseFromButton1AndWithNoFromTheHeader()
-        Using answers As New Dialogs(Sub(d) CType(d, App.Forms.AboutForm).Button1.PerformClick(),
+        Dim kept As Boolean
+        Using answers As New Dialogs(Sub(d)
+                                         kept = CloseIsCancelled(d)
+                                         CType(d, App.Forms.AboutForm).Button1.PerformClick()
+                                     End Sub,
                                      Sub(d) Raise(CType(d, App.Forms.AboutForm).PngButton1, "OnClick", EventArgs.Empty))
             form.ImportantToolStripMenuItem.PerformClick()
             form.ImportantToolStripMenuItem.PerformClick()
@@ -64,6 +83,7 @@ Public Class WindowTests
             Assert.That(answers.Seen(0).Visible Or answers.Seen(1).Visible, [Is].False)
             Assert.That(answers.Seen(1).DialogResult, [Is].EqualTo(DialogResult.No))
         End Using
+        Assert.That(kept, [Is].True, "a cancelled close keeps the dialog and its shadow")
     End Sub
 
     <Test>

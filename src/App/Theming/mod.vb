@@ -24,10 +24,11 @@ Friend Module ThemeHelpers
         ' are replaced by the blend further down.
         brush = New LinearGradientBrush(bounds, startColor, endColor, LinearGradientMode.Vertical)
         ' A strip one pixel wide and as tall as bounds is enough, because a vertical gradient does
-        ' not vary across a row.
+        ' not vary across a row. The strip stands at bounds' top, so it samples the gradient there.
         sample = New Bitmap(1, bounds.Height)
         canvas = Graphics.FromImage(sample)
-        canvas.FillRectangle(brush, New Rectangle(0, 0, 1, bounds.Height))
+        canvas.TranslateTransform(0, -bounds.Y)
+        canvas.FillRectangle(brush, New Rectangle(0, bounds.Y, 1, bounds.Height))
         ' The four stops are the top colour, the one-third tone, the bottom colour, and then the
         ' one-third tone again.
         blend = New ColorBlend(4)

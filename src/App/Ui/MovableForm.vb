@@ -68,6 +68,7 @@ Namespace App.Ui
 
         Protected Overrides Sub OnClosing(ByVal e As CancelEventArgs)
             MyBase.OnClosing(e)
+            If e.Cancel Then Exit Sub
             If hostForm IsNot Nothing Then
                 hostForm.Close()
             End If
@@ -98,6 +99,7 @@ Namespace App.Ui
         End Sub
 
         Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
+            MyBase.OnMouseDown(e)
             If (Me.Movable) Then
                 LayeredWindowNative.ReleaseCapture()
                 ' WM_SYSCOMMAND hands the drag to the system move loop. Capture is released first
@@ -106,7 +108,6 @@ Namespace App.Ui
                 ' The move loop consumes the button release, so MouseUp is raised here by hand.
                 MyBase.OnMouseUp(e)
             End If
-            MyBase.OnMouseDown(e)
         End Sub
 
         Protected Overrides ReadOnly Property CreateParams() As CreateParams

@@ -185,11 +185,14 @@ Partial Class RenderPanel
         flag = hovering
         If flag Then
             e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
+        Else
             e.Graphics.SmoothingMode = SmoothingMode.Default
         End If
 
         path = New GraphicsPath
         transform = New Matrix
+        Dim brush As New SolidBrush(ForeColor)
+        Dim pen As New Pen(ForeColor)
 
         '---------------------------------------------------------------------------------------
         ' Partidos al medio
@@ -202,25 +205,27 @@ Partial Class RenderPanel
 
         flag = (_renderStyle = RenderStyle.Overflow)
         If flag Then
-            e.Graphics.FillRectangle(New SolidBrush(ForeColor), offsetX, offsetY, 11, 2)
+            e.Graphics.FillRectangle(brush, offsetX, offsetY, 11, 2)
             path.AddPolygon(arrowPoints)
             ' The bar covers rows offsetY and offsetY+1, so starting the arrow at +3 leaves a one
             ' pixel gap.
             transform.Translate(offsetX, offsetY + 3)
             path.Transform(transform)
-            e.Graphics.FillPolygon(New SolidBrush(ForeColor), path.PathPoints)
+            e.Graphics.FillPolygon(brush, path.PathPoints)
         Else
             path.AddPolygon(crossPoints)
             transform.Translate(offsetX, offsetY)
             path.Transform(transform)
             ' Drawing the outline as well as filling keeps the thin arms whole, because the
             ' outline also covers the edge pixels.
-            e.Graphics.DrawPolygon(New Pen(ForeColor), path.PathPoints)
-            e.Graphics.FillPolygon(New SolidBrush(ForeColor), path.PathPoints)
+            e.Graphics.DrawPolygon(pen, path.PathPoints)
+            e.Graphics.FillPolygon(brush, path.PathPoints)
         End If
 
         path.Dispose()
         transform.Dispose()
+        brush.Dispose()
+        pen.Dispose()
     End Sub
     Private Sub RenderPanel_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles Me.MouseEnter
         hovering = True
