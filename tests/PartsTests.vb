@@ -103,15 +103,15 @@ Public Class PartsTests
 
     <Test>
     Public Sub RenderPanel_DrawsAnArrowUnderABarOrACross()
-        Dim draw = Function(style As App.Ui2.RenderStyle) As Bitmap
-                       Dim panel As New App.Ui2.RenderPanel With {.Size = New Size(16, 16), .ForeColor = Color.Black}
+        Dim draw = Function(style As App.Ui.RenderStyle) As Bitmap
+                       Dim panel As New App.Ui.RenderPanel With {.Size = New Size(16, 16), .ForeColor = Color.Black}
                        panel.SetRenderStyle(style)
                        Dim picture As New Bitmap(16, 16)
                        panel.DrawToBitmap(picture, New Rectangle(0, 0, 16, 16))
                        Return picture
                    End Function
         Dim black As Integer = Color.Black.ToArgb()
-        Using arrow As Bitmap = draw(App.Ui2.RenderStyle.Overflow), cross As Bitmap = draw(App.Ui2.RenderStyle.Cross)
+        Using arrow As Bitmap = draw(App.Ui.RenderStyle.Overflow), cross As Bitmap = draw(App.Ui.RenderStyle.Cross)
             Assert.That(arrow.GetPixel(12, 4).ToArgb(), [Is].EqualTo(black), "the bar")
             Assert.That(arrow.GetPixel(6, 11).ToArgb(), [Is].EqualTo(black), "the arrow")
             Assert.That(cross.GetPixel(7, 8).ToArgb(), [Is].EqualTo(black), "the cross's middle")

@@ -1,4 +1,4 @@
-Namespace App.Ui2
+Namespace App.Ui
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Friend Class RenderPanel
     Inherits System.Windows.Forms.Control

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.Drawing.Drawing2D
 
-Namespace App.Ui2
+Namespace App.Ui
 Partial Class RenderPanel
 
     ''' <summary>
