@@ -14,8 +14,6 @@ Partial Friend Class FileListForm
     Friend WithEvents Splitter2 As System.Windows.Forms.Splitter
     Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
     Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
-    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel

@@ -8,36 +8,6 @@ Partial Class MainForm
     ''' form.
     ''' </summary>
     Private _components As System.ComponentModel.IContainer
-    Friend WithEvents _firstListView As System.Windows.Forms.ListView
-    Friend WithEvents _firstListColumn3 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents _firstListColumn2 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents _firstListColumn4 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents _firstListColumn9 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents _firstContextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents _deleteSingleMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _firstSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents _addSingleMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _fourthSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents _selectAllMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _deselectAllMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _invertSelectionMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _statusStrip As System.Windows.Forms.StatusStrip
-    Friend WithEvents _openFileDialog As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents _folderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents _thirdPanel As System.Windows.Forms.Panel
-    Friend WithEvents _linkLabel3 As System.Windows.Forms.LinkLabel
-    Friend WithEvents _linkLabel2 As System.Windows.Forms.LinkLabel
-    Friend WithEvents _linkLabel1 As System.Windows.Forms.LinkLabel
-    Friend WithEvents _linkLabel4 As System.Windows.Forms.LinkLabel
-    Friend WithEvents _clearSelectionLink As System.Windows.Forms.LinkLabel
-    Friend WithEvents _invertSelectionLink As System.Windows.Forms.LinkLabel
-    Friend WithEvents _detailsSplitter As System.Windows.Forms.Splitter
-    Friend WithEvents _label3 As System.Windows.Forms.Label
-    Friend WithEvents _contentPanel As System.Windows.Forms.Panel
-    Friend WithEvents _firstSplitter As System.Windows.Forms.Splitter
-    Friend WithEvents _label2 As System.Windows.Forms.Label
-    Friend WithEvents _filterLabel As System.Windows.Forms.Label
-    Friend WithEvents _includeCheckBox As System.Windows.Forms.CheckBox
 
     Public Sub New()
         ' The base Form must be constructed before InitializeComponent adds controls to it.
