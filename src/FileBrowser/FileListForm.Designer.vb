@@ -5,7 +5,7 @@ Partial Class FileListForm
 
     Private _resource As Object
 
-    Private _searchText As Object
+    Private _selectedFolder As Object
     Private _fileCount As Integer = 0
 
     Public Sub New()

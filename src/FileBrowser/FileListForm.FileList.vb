@@ -19,27 +19,19 @@ Partial Friend Class FileListForm
     Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
 
-    Private Sub HandleNoOp(ByVal sender As Object, ByVal e As System.EventArgs)
-
-    End Sub
-
     Private Sub ChooseFolderAndLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        Dim IsFolderSelected As Boolean
-
-        IsFolderSelected = FolderBrowserDialog1.ShowDialog() = DialogResult.OK
-
-        If IsFolderSelected = True Then
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
 
             ListView1.Items.Clear()
-            _searchText = FolderBrowserDialog1.SelectedPath
+            _selectedFolder = FolderBrowserDialog1.SelectedPath
 
-            ToolStripStatusLabel1.Text = "" & _searchText
+            ToolStripStatusLabel1.Text = "" & _selectedFolder
 
             ' Reset so each new folder's rows are numbered from 1 again.
             _fileCount = 0
 
-            ResetCheckBoxes()
+            DisableControls()
 
             Try
 
@@ -48,14 +40,14 @@ Partial Friend Class FileListForm
             Catch ex As Exception
             End Try
 
-            SetCheckBoxes()
+            EnableControls()
 
         End If
 
     End Sub
 
 
-    Private Sub AddListItem(ByVal itm As String)
+    Private Sub AddListItem(ByVal filePath As String)
 
         Dim lvi As ListViewItem
         ' Incremented before use, so numbering starts at 1 after the reset in ChooseFolderAndLoad.
@@ -64,11 +56,11 @@ Partial Friend Class FileListForm
         ' The item has no text of its own, so the first column stays empty and the running number
         ' goes in the second.
         lvi.SubItems.Add(CStr(_fileCount))
-        lvi.SubItems.Add(Path.GetFileName(itm))
+        lvi.SubItems.Add(Path.GetFileName(filePath))
         ' CLng rounds half to even, so 1536 bytes (1.5 KB) shows 2, 2560 bytes (2.5 KB) also shows
         ' 2, and files under 512 bytes show 0.
-        lvi.SubItems.Add(CStr(CLng(FileLen(itm) / 1024)) & "")
-        lvi.SubItems.Add(itm)
+        lvi.SubItems.Add(CStr(CLng(FileLen(filePath) / 1024)) & "")
+        lvi.SubItems.Add(filePath)
 
         ListView1.Items.Add(lvi)
         ' Lets the form repaint, so rows appear while the scan is still running.
@@ -76,20 +68,20 @@ Partial Friend Class FileListForm
 
     End Sub
 
-    Private Sub LoadFiles(ByVal strDirectory As String)
+    Private Sub LoadFiles(ByVal folderPath As String)
 
-        If strDirectory Is Nothing Then Exit Sub
+        If folderPath Is Nothing Then Exit Sub
 
-        Dim di As New IO.DirectoryInfo(strDirectory)
-        Dim fi As IO.FileInfo
-        Dim diar1 As IO.DirectoryInfo
+        Dim folder As New IO.DirectoryInfo(folderPath)
+        Dim file As IO.FileInfo
+        Dim subfolder As IO.DirectoryInfo
 
         ' A folder that is gone or denies access is passed over. Any other exception leaves the
         ' whole walk and is swallowed by the caller; rows already added stay listed.
         Try
 
-            For Each fi In di.GetFiles("*.*")
-                AddListItem(fi.FullName)
+            For Each file In folder.GetFiles("*.*")
+                AddListItem(file.FullName)
                 Application.DoEvents()
             Next
 
@@ -97,8 +89,8 @@ Partial Friend Class FileListForm
 
                 ' Recurses once per subfolder, as deep as the tree goes, and only while CheckBox2
                 ' is checked.
-                For Each diar1 In di.GetDirectories
-                    LoadFiles(diar1.FullName)
+                For Each subfolder In folder.GetDirectories
+                    LoadFiles(subfolder.FullName)
                     Application.DoEvents()
                 Next
 
@@ -133,11 +125,11 @@ Partial Friend Class FileListForm
     Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel1.LinkClicked, SelectAllMenuItem1.Click
 
         Dim i As Integer
-        Dim liv As Integer
-        ' With no rows, liv is -1 and the loop does not run.
-        liv = ListView1.Items.Count - 1
+        Dim lastIndex As Integer
+        ' With no rows, lastIndex is -1 and the loop does not run.
+        lastIndex = ListView1.Items.Count - 1
 
-        For i = 0 To liv
+        For i = 0 To lastIndex
 
             ListView1.Items(i).Checked = True
 
@@ -161,10 +153,10 @@ Partial Friend Class FileListForm
     Private Sub InvertSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel3.LinkClicked, InvertSelectionMenuItem1.Click
 
         Dim i As Integer
-        Dim liv As Integer
-        liv = ListView1.Items.Count - 1
+        Dim lastIndex As Integer
+        lastIndex = ListView1.Items.Count - 1
 
-        For i = 0 To liv
+        For i = 0 To lastIndex
 
             ListView1.Items(i).Checked = Not ListView1.Items(i).Checked
 

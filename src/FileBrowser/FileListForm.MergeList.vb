@@ -7,7 +7,7 @@ Namespace FileBrowser
         ''' stays empty, column 1 holds its position in ListView1, and columns 2 to 4 are copied
         ''' from the source.
         ''' </summary>
-        Private Sub RebuildListView(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
+        Private Sub MoveSelectedResultRow(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
             If ListView2.SelectedItems.Count <> 0 Then
                 Dim item As New ListViewItem
                 item.SubItems.Add(CStr(ListView1.Items.Count + 1))
@@ -45,7 +45,7 @@ Namespace FileBrowser
         ''' Copies every checked row of ListView2 to the end of ListView1 in list order, then
         ''' removes the checked rows and renumbers what remains.
         ''' </summary>
-        Private Sub SyncListViewRows(sender As Object, e As EventArgs) Handles Button3.Click, ToolStripMenuItem4.Click
+        Private Sub MoveCheckedResultRows(sender As Object, e As EventArgs) Handles Button3.Click, ToolStripMenuItem4.Click
             For i As Integer = 0 To ListView2.Items.Count - 1
                 If ListView2.Items(i).Checked Then
                     Dim item As New ListViewItem
@@ -84,9 +84,9 @@ Namespace FileBrowser
         End Sub
 
         ''' <summary>
-        ''' Mirror of SyncListViewRows, moving checked rows from ListView1 to ListView2.
+        ''' Mirror of MoveCheckedResultRows, moving checked rows from ListView1 to ListView2.
         ''' </summary>
-        Private Sub PopulateListViewRows(sender As Object, e As EventArgs) Handles Button2.Click, ToolStripMenuItem8.Click
+        Private Sub MoveCheckedFileRows(sender As Object, e As EventArgs) Handles Button2.Click, ToolStripMenuItem8.Click
             For i As Integer = 0 To ListView1.Items.Count - 1
                 If ListView1.Items(i).Checked Then
                     Dim item As New ListViewItem
@@ -122,8 +122,8 @@ Namespace FileBrowser
             Next
         End Sub
 
-        Private Sub RefreshToolbarState(sender As Object, e As EventArgs) Handles Button4.Click
-            ResetCheckBoxes()
+        Private Sub OnMergeClicked(sender As Object, e As EventArgs) Handles Button4.Click
+            DisableControls()
             ' Without registration, a list of more than five entries is refused before anything is
             ' processed. A list of exactly one entry, or an empty list, also gets only a message.
             If Not RegistryAccess.RegistryHelper._initialized And ListView2.Items.Count > 5 Then
@@ -140,9 +140,9 @@ Namespace FileBrowser
                         ListView2.Items(i).Checked = False
                     Next
                     If RadioButton1.Checked Then
-                        RunValidation()
+                        MergeThroughExcel()
                     Else
-                        LoadTablesFromSheet()
+                        MergeThroughNpoi()
                     End If
                 End If
             Else
@@ -150,23 +150,23 @@ Namespace FileBrowser
                 emptyMessage.ShowDialog()
             End If
             ' Runs on every path, including the refused and message-only ones.
-            SetCheckBoxes()
+            EnableControls()
         End Sub
 
-        Private Sub RunValidation()
+        Private Sub MergeThroughExcel()
             Dim exporter As New App.ListViewExport.ListViewExporter
             Dim alternateExporter As New Global.ListViewExport.ListViewExporter
             ' CheckBox1 chooses the prompting variant and CheckBox3 chooses the alternate
             ' exporter. Both exporters are created either way.
             If CheckBox1.Checked Then
                 If CheckBox3.Checked Then
-                    If alternateExporter.ExportListViewAlternate(ListView2, _searchText, ToolStripStatusLabel2, 1) Then
+                    If alternateExporter.ExportListViewAlternate(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
                         Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
                     End If
                 Else
-                    If exporter.ExportListViewWithPrompt(ListView2, _searchText, ToolStripStatusLabel2, 1) Then
+                    If exporter.ExportListViewWithPrompt(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
                         Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
@@ -174,13 +174,13 @@ Namespace FileBrowser
                 End If
             Else
                 If CheckBox3.Checked Then
-                    If alternateExporter.ExportListView(ListView2, _searchText, ToolStripStatusLabel2, 1) Then
+                    If alternateExporter.ExportListView(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
                         Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
                     End If
                 Else
-                    If exporter.ExportListViewToFile(ListView2, _searchText, ToolStripStatusLabel2, 1) Then
+                    If exporter.ExportListViewToFile(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
                         Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
@@ -190,7 +190,7 @@ Namespace FileBrowser
             GC.Collect()
         End Sub
 
-        Private Sub LoadTablesFromSheet()
+        Private Sub MergeThroughNpoi()
             ' With an empty list the upper bound is -1, which gives a zero-length array.
             Dim tables(ListView2.Items.Count - 1) As DataTable
             Dim path As String
@@ -212,7 +212,7 @@ Namespace FileBrowser
                 ListView2.Items(i).Checked = True
                 ToolStripStatusLabel2.Text = "" & CStr(i + 1) & "" & ListView2.Items(i).SubItems(2).Text
             Next
-            If SpreadsheetExport.SheetExporter.ExportWorkbookWithDialog(tables, _searchText, ToolStripStatusLabel2) Then
+            If SpreadsheetExport.SheetExporter.ExportWorkbookWithDialog(tables, _selectedFolder, ToolStripStatusLabel2) Then
                 Me.Focus()
                 Dim doneMessage As New MyBox("", "")
                 doneMessage.ShowDialog()
@@ -221,7 +221,7 @@ Namespace FileBrowser
             GC.Collect()
         End Sub
 
-        Private Sub ResetCheckBoxes()
+        Private Sub DisableControls()
             ListView1.Enabled = False
             ListView2.Enabled = False
             Button1.Enabled = False
@@ -236,7 +236,7 @@ Namespace FileBrowser
             CheckBox3.Enabled = False
         End Sub
 
-        Private Sub SetCheckBoxes()
+        Private Sub EnableControls()
             ListView1.Enabled = True
             ListView2.Enabled = True
             Button1.Enabled = True
@@ -248,7 +248,7 @@ Namespace FileBrowser
             Label2.Enabled = True
             Label1.Enabled = True
             ' CheckBox1 and CheckBox3 are re-enabled only in RadioButton1 mode. Otherwise they
-            ' keep whatever state they had, which is disabled after ResetCheckBoxes.
+            ' keep whatever state they had, which is disabled after DisableControls.
             If RadioButton1.Checked Then
                 CheckBox1.Enabled = True
                 CheckBox3.Enabled = True
@@ -303,10 +303,10 @@ Namespace FileBrowser
         End Sub
 
         ''' <summary>
-        ''' Mirror of RebuildListView: moves the first selected row of ListView1 to the end of
+        ''' Mirror of MoveSelectedResultRow: moves the first selected row of ListView1 to the end of
         ''' ListView2.
         ''' </summary>
-        Private Sub MoveSelectedRow(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
+        Private Sub MoveSelectedFileRow(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
             If ListView1.SelectedItems.Count <> 0 Then
                 Dim item As New ListViewItem
                 item.SubItems.Add(CStr(ListView2.Items.Count + 1))

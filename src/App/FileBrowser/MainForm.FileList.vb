@@ -5,66 +5,66 @@ Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub OnSaveClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActionButton1.Click
+    Private Sub ChooseFolderAndLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActionButton1.Click
         If FolderBrowser.ShowDialog() = Windows.Forms.DialogResult.OK Then
             GetFileListView(Me).Items.Clear()
-            _loadedContent = FolderBrowser.SelectedPath
-            SetToolStripItemText(GetStatusLabel1(Me), LookupResource(4798) & _loadedContent)
+            _selectedFolder = FolderBrowser.SelectedPath
+            SetToolStripItemText(GetStatusLabel1(Me), LookupResource(4798) & _selectedFolder)
             ' The counter restarts so that numbering of the new folder begins at 1.
             _itemIndex = 0
-            iniciarBusqueda()
+            DisableControls()
             ' A folder that is gone or denies access is passed over; any other exception ends the
-            ' scan, but the entries already added stay listed and encontrados still runs.
+            ' scan, but the entries already added stay listed and EnableControls still runs.
             Try
                 LoadDirectory(FolderBrowser.SelectedPath)
             Catch ex As Exception
             End Try
-            encontrados()
+            EnableControls()
         End If
     End Sub
 
-    Private Sub AddFileItem(ByVal t As String)
+    Private Sub AddFileItem(ByVal filePath As String)
         _itemIndex += 1
         ' A new item starts with an empty first column. Subitems 1 to 4 then hold the number,
-        ' name, size and full path, and PopulateListView reads them by these indexes.
+        ' name, size and full path, and MoveCheckedFileRows reads them by these indexes.
         Dim item As New ListViewItem
         item.SubItems.Add(CStr(_itemIndex))
-        item.SubItems.Add(Path.GetFileName(t))
+        item.SubItems.Add(Path.GetFileName(filePath))
         ' The size is bytes divided by 1024 and rounded to the nearest whole number, with halves
         ' going to the even neighbour. For example, 1536 bytes shows as 2 and 2560 bytes also
         ' shows as 2.
-        item.SubItems.Add(CStr(CLng(FileLen(t) / 1024)) & LookupResource(5240))
-        item.SubItems.Add(t)
+        item.SubItems.Add(CStr(CLng(FileLen(filePath) / 1024)) & LookupResource(5240))
+        item.SubItems.Add(filePath)
         GetFileListView(Me).Items.Add(item)
         ' DoEvents keeps the form responsive while scanning, so other handlers can run before the
         ' scan finishes.
         Application.DoEvents()
     End Sub
 
-    Private Sub LoadDirectory(ByVal e As String)
+    Private Sub LoadDirectory(ByVal folderPath As String)
         'Buscador recursivo de archivos
-        If Not e Is Nothing Then
-            Dim directorio As New DirectoryInfo(e)
+        If Not folderPath Is Nothing Then
+            Dim folder As New DirectoryInfo(folderPath)
             Try
-                Dim im As FileInfo() = directorio.GetFiles(LookupResource(5248))
-                For Each fi As FileInfo In im
+                Dim files As FileInfo() = folder.GetFiles(LookupResource(5248))
+                For Each fi As FileInfo In files
                     AddFileItem(fi.FullName)
                     Application.DoEvents()
                 Next
-                Dim im2 As FileInfo() = directorio.GetFiles(LookupResource(5262))
-                For Each fi As FileInfo In im2
+                Dim moreFiles As FileInfo() = folder.GetFiles(LookupResource(5262))
+                For Each fi As FileInfo In moreFiles
                     AddFileItem(fi.FullName)
                 Next
                 ' Subfolders are searched only while the option box is checked.
                 If GetOptionCheckBox(Me).Checked Then
-                    Dim dir As DirectoryInfo() = directorio.GetDirectories()
-                    Dim iter As Integer = 0
-                    While iter < dir.Length
-                        Dim difo As DirectoryInfo = dir(iter)
+                    Dim subfolders As DirectoryInfo() = folder.GetDirectories()
+                    Dim index As Integer = 0
+                    While index < subfolders.Length
+                        Dim subfolder As DirectoryInfo = subfolders(index)
 
-                        LoadDirectory(difo.FullName)
+                        LoadDirectory(subfolder.FullName)
                         Application.DoEvents()
-                        iter += 1
+                        index += 1
                     End While
                 End If
             Catch u As DirectoryNotFoundException
@@ -117,45 +117,45 @@ Partial Class MainForm
 
     End Sub
 
-    Private Sub PopulateListView(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButton2.Click, AddSelectedMenuItem.Click
+    Private Sub MoveCheckedFileRows(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButton2.Click, AddSelectedMenuItem.Click
         Dim item As ListViewItem
-        Dim iob As Integer = 0
-        Dim bol As Integer = GetFileListView(Me).Items.Count - 1
-        While iob <= bol
-            If GetFileListView(Me).Items(iob).Checked Then
+        Dim i As Integer = 0
+        Dim lastIndex As Integer = GetFileListView(Me).Items.Count - 1
+        While i <= lastIndex
+            If GetFileListView(Me).Items(i).Checked Then
                 item = New ListViewItem
                 ' The new entry is numbered after the entries already in the result list. Name,
                 ' size and path are copied from subitems 2 to 4.
                 item.SubItems.Add(CStr(GetResultListView(Me).Items.Count + 1))
                 Try
-                    item.SubItems.Add(GetFileListView(Me).Items(iob).SubItems(2).Text)
+                    item.SubItems.Add(GetFileListView(Me).Items(i).SubItems(2).Text)
                 Catch ex As Exception
                     item.SubItems.Add("")
                 End Try
                 Try
-                    item.SubItems.Add(GetFileListView(Me).Items(iob).SubItems(3).Text)
+                    item.SubItems.Add(GetFileListView(Me).Items(i).SubItems(3).Text)
                 Catch ex As Exception
                     item.SubItems.Add("")
                 End Try
                 Try
-                    item.SubItems.Add(GetFileListView(Me).Items(iob).SubItems(4).Text)
+                    item.SubItems.Add(GetFileListView(Me).Items(i).SubItems(4).Text)
                 Catch ex As Exception
                     item.SubItems.Add("")
                 End Try
                 GetResultListView(Me).Items.Add(item)
             End If
 
-            iob = iob + 1
+            i = i + 1
         End While
 
         ' Removal runs backward so that removing an entry does not shift the entries still to be
         ' checked.
-        Dim ibo As Integer = GetFileListView(Me).Items.Count - 1
-        While ibo >= 0
-            If GetFileListView(Me).Items(ibo).Checked Then
-                GetFileListView(Me).Items(ibo).Remove()
+        Dim index As Integer = GetFileListView(Me).Items.Count - 1
+        While index >= 0
+            If GetFileListView(Me).Items(index).Checked Then
+                GetFileListView(Me).Items(index).Remove()
             End If
-            ibo = ibo - 1
+            index = index - 1
         End While
 
         ' The remaining entries are renumbered 1 to n in their current order.
@@ -173,11 +173,11 @@ Partial Class MainForm
 
     ''' <summary>
     ''' Merges the files of the result list side by side, each file's columns to the right of the
-    ''' last, as FileListForm.RefreshToolbarState merges by row: the same notices and the same
+    ''' last, as FileListForm.OnMergeClicked merges by row: the same notices and the same
     ''' limit while unregistered, and the controls enabled again on every path.
     ''' </summary>
     Private Sub OnMergeClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButton4.Click
-        iniciarBusqueda()
+        DisableControls()
         If Not RegistryAccess.RegistryHelper._initialized And GetResultListView(Me).Items.Count > 5 Then
             Dim limitMessage As New MyBox("", "")
             limitMessage.ShowDialog()
@@ -191,7 +191,7 @@ Partial Class MainForm
                 Next
                 If ModeRadioButton1.Checked Then
                     Dim exporter As New App.ListViewExport.ListViewExporter
-                    If exporter.ExportListViewSilently(GetResultListView(Me), _loadedContent, StatusLabel2, 1) Then
+                    If exporter.ExportListViewSilently(GetResultListView(Me), _selectedFolder, StatusLabel2, 1) Then
                         Me.Focus()
                         Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
@@ -202,7 +202,7 @@ Partial Class MainForm
             Dim emptyMessage As New MyBox("", "")
             emptyMessage.ShowDialog()
         End If
-        encontrados()
+        EnableControls()
     End Sub
 
 End Class

@@ -5,7 +5,7 @@ Partial Class MainForm
     ''' <summary>
     ''' Moves every checked result row to the end of the file list, then renumbers the result list.
     ''' </summary>
-    Private Sub RebuildListView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActionButton3.Click, ToolsMenuItem.Click
+    Private Sub MoveCheckedResultRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActionButton3.Click, ToolsMenuItem.Click
         Dim newItem As ListViewItem
 
         For x As Integer = 0 To GetResultListView(Me).Items.Count - 1
@@ -111,7 +111,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub ValidateRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteItemMenuItem.Click
+    Private Sub RemoveSelectedFileRow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteItemMenuItem.Click
         ' With nothing selected, the list is left unchanged and not renumbered.
         Dim hasSelection As Boolean = GetFileListView(Me).SelectedItems.Count <> 0
         If Not hasSelection Then
@@ -129,7 +129,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub RemoveSelectedRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteSelectedMenuItem.Click
+    Private Sub RemoveCheckedFileRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteSelectedMenuItem.Click
         ' The loop runs backwards so removing a checked row does not skip the row after it.
         For x As Integer = GetFileListView(Me).Items.Count - 1 To 0 Step -1
             If GetFileListView(Me).Items(x).Checked Then
@@ -145,7 +145,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub ExportRowsToList(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddItemMenuItem.Click
+    Private Sub MoveSelectedFileRow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddItemMenuItem.Click
         Dim newItem As ListViewItem
         Dim hasSelection As Boolean = GetFileListView(Me).SelectedItems.Count <> 0
         If Not hasSelection Then
@@ -184,7 +184,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub RemoveEmptyRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectMenuItem.Click
+    Private Sub RemoveSelectedResultRow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectMenuItem.Click
         Dim hasSelection As Boolean = GetResultListView(Me).SelectedItems.Count <> 0
         If Not hasSelection Then
             Exit Sub
@@ -200,7 +200,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub DeleteItemsInRange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditMenuItem.Click
+    Private Sub RemoveCheckedResultRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditMenuItem.Click
         ' The loop runs backwards so removing a checked row does not skip the row after it.
         For x As Integer = GetResultListView(Me).Items.Count - 1 To 0 Step -1
             If GetResultListView(Me).Items(x).Checked Then
@@ -216,7 +216,7 @@ Partial Class MainForm
         Next
     End Sub
 
-    Private Sub ExportAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewMenuItem.Click
+    Private Sub MoveSelectedResultRow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewMenuItem.Click
         Dim newItem As ListViewItem
         Dim hasSelection As Boolean = GetResultListView(Me).SelectedItems.Count <> 0
         If Not hasSelection Then

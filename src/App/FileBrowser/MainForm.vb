@@ -17,7 +17,7 @@ Partial Class MainForm
 
         '添加任何初始化
     End Sub
-    Private _loadedContent As Object
+    Private _selectedFolder As Object
     Private _itemIndex As Integer = 0
     ''' <summary>
     ''' Keeps the debugger from stepping into Dispose.
@@ -72,7 +72,7 @@ Partial Class MainForm
     ''' Disables the lists, buttons and options while a folder is read or files are merged.
     ''' ModeRadioButton2 stays as the designer left it.
     ''' </summary>
-    Private Sub iniciarBusqueda()
+    Private Sub DisableControls()
         FileListView.Enabled = False
         ResultListView.Enabled = False
         ActionButton1.Enabled = False
@@ -85,7 +85,7 @@ Partial Class MainForm
         TitleLabel.Enabled = False
     End Sub
 
-    Private Sub encontrados()
+    Private Sub EnableControls()
         FileListView.Enabled = True
         ResultListView.Enabled = True
         ActionButton1.Enabled = True
