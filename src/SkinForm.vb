@@ -10,28 +10,28 @@ Imports System.Drawing.Drawing2D
 Class SkinForm
     Inherits Form
 
-    Public Sub New(ByVal skinMain_0 As SkinMain)
-        Me.mainForm = skinMain_0
+    Public Sub New(ByVal mainForm As SkinMain)
+        Me.mainForm = mainForm
         Me.InitializeComponent()
 
-        Me.TopMost = skinMain_0.TopMost
-        skinMain_0.BringToFront()
+        Me.TopMost = mainForm.TopMost
+        mainForm.BringToFront()
         Me.ShowInTaskbar = False
 
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
-        Me.Location = New Point(skinMain_0.Location.X - 5, skinMain_0.Location.Y - 5)
-        Me.Icon = skinMain_0.Icon
-        Me.ShowIcon = skinMain_0.ShowIcon
+        Me.Location = New Point(mainForm.Location.X - 5, mainForm.Location.Y - 5)
+        Me.Icon = mainForm.Icon
+        Me.ShowIcon = mainForm.ShowIcon
 
-        Me.Width = skinMain_0.Width + 10
-        Me.Height = skinMain_0.Height + 10
-        Me.Text = skinMain_0.Text
+        Me.Width = mainForm.Width + 10
+        Me.Height = mainForm.Height + 10
+        Me.Text = mainForm.Text
 
         ' These handlers keep the shadow's position, size and visibility in step with the main
         ' form.
-        AddHandler skinMain_0.LocationChanged, AddressOf Me.MainForm_LocationChanged
-        AddHandler skinMain_0.SizeChanged, AddressOf Me.MainForm_SizeChanged
-        AddHandler skinMain_0.VisibleChanged, AddressOf Me.MainForm_VisibleChanged
+        AddHandler mainForm.LocationChanged, AddressOf Me.MainForm_LocationChanged
+        AddHandler mainForm.SizeChanged, AddressOf Me.MainForm_SizeChanged
+        AddHandler mainForm.VisibleChanged, AddressOf Me.MainForm_VisibleChanged
 
         Me.UpdateSkin()
         Me.SetLayeredStyle()
@@ -51,24 +51,24 @@ Class SkinForm
     ''' </summary>
     Private Sub AttachToMain()
 
-        Me.TopMost = CType(Me.mainForm, Form).TopMost
-        CType(Me.mainForm, Control).BringToFront()
+        Me.TopMost = Me.mainForm.TopMost
+        Me.mainForm.BringToFront()
         Me.ShowInTaskbar = False
 
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
-        Me.Location = New Point(CType(Me.mainForm, Form).Location.X - 5, CType(Me.mainForm, Form).Location.Y - 5)
-        Me.Icon = CType(Me.mainForm, Form).Icon
-        Me.ShowIcon = CType(Me.mainForm, Form).ShowIcon
+        Me.Location = New Point(Me.mainForm.Location.X - 5, Me.mainForm.Location.Y - 5)
+        Me.Icon = Me.mainForm.Icon
+        Me.ShowIcon = Me.mainForm.ShowIcon
 
 
-        Me.Width = CType(Me.mainForm, Control).Width + 10
-        Me.Height = CType(Me.mainForm, Control).Height + 10
-        Me.Text = CType(Me.mainForm, Form).Text
+        Me.Width = Me.mainForm.Width + 10
+        Me.Height = Me.mainForm.Height + 10
+        Me.Text = Me.mainForm.Text
 
 
-        AddHandler CType(Me.mainForm, Control).LocationChanged, AddressOf Me.MainForm_LocationChanged
-        AddHandler CType(Me.mainForm, Control).SizeChanged, AddressOf Me.MainForm_SizeChanged
-        AddHandler CType(Me.mainForm, Control).VisibleChanged, AddressOf Me.MainForm_VisibleChanged
+        AddHandler Me.mainForm.LocationChanged, AddressOf Me.MainForm_LocationChanged
+        AddHandler Me.mainForm.SizeChanged, AddressOf Me.MainForm_SizeChanged
+        AddHandler Me.mainForm.VisibleChanged, AddressOf Me.MainForm_VisibleChanged
 
         Me.UpdateSkin()
         Me.SetLayeredStyle()
@@ -78,10 +78,10 @@ Class SkinForm
 
     Protected Overrides ReadOnly Property CreateParams As CreateParams
         Get
-            Dim createParams_ As CreateParams = MyBase.CreateParams
+            Dim params As CreateParams = MyBase.CreateParams
             ' 524288 is WS_EX_LAYERED, which UpdateLayeredWindow requires.
-            createParams_.ExStyle = (createParams_.ExStyle Or 524288)
-            Return createParams_
+            params.ExStyle = (params.ExStyle Or 524288)
+            Return params
         End Get
     End Property
 
@@ -92,17 +92,17 @@ Class SkinForm
     End Sub
 
     Private Sub MainForm_LocationChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Me.Location = New Point(CType(Me.mainForm, Control).Left - 5, CType(Me.mainForm, Control).Top - 5)
+        Me.Location = New Point(Me.mainForm.Left - 5, Me.mainForm.Top - 5)
     End Sub
     Private Sub MainForm_SizeChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Me.Width = CType(Me.mainForm, Control).Width + 10
-        Me.Height = CType(Me.mainForm, Control).Height + 10
+        Me.Width = Me.mainForm.Width + 10
+        Me.Height = Me.mainForm.Height + 10
         ' The layered image is sized from the main form, so it must be redrawn after every resize.
         Me.UpdateSkin()
     End Sub
 
     Private Sub MainForm_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Me.Visible = CType(Me.mainForm, Control).Visible
+        Me.Visible = Me.mainForm.Visible
     End Sub
 
     Private Sub SetLayeredStyle()
@@ -117,50 +117,50 @@ Class SkinForm
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub UpdateSkin()
-        Dim bitmap As New Bitmap(CType(Me.mainForm, Control).Width + 10, CType(Me.mainForm, Control).Height + 10)
+        Dim bitmap As New Bitmap(Me.mainForm.Width + 10, Me.mainForm.Height + 10)
         Dim forZoom As New Rectangle(20, 20, 20, 20)
-        Dim m_g As Graphics = Graphics.FromImage(bitmap)
-        m_g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-        m_g.PixelOffsetMode = PixelOffsetMode.HighQuality
+        Dim canvas As Graphics = Graphics.FromImage(bitmap)
+        canvas.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        canvas.PixelOffsetMode = PixelOffsetMode.HighQuality
 
-        App.ImageLayout.ImageLayoutHelper.DrawBorderedImage(m_g, Global.My.Resources.Resources.Shadow, Me.ClientRectangle, Rectangle.FromLTRB(forZoom.X, forZoom.Y, forZoom.Width, forZoom.Height), 1, 1)
+        App.ImageLayout.ImageLayoutHelper.DrawBorderedImage(canvas, Global.My.Resources.Resources.Shadow, Me.ClientRectangle, Rectangle.FromLTRB(forZoom.X, forZoom.Y, forZoom.Width, forZoom.Height), 1, 1)
         ' A new Bitmap(w, h) is 32bpp ARGB, so this throws only if the bitmap's format is changed.
         If (Not Image.IsCanonicalPixelFormat(bitmap.PixelFormat)) Or (Not Image.IsAlphaPixelFormat(bitmap.PixelFormat)) Then
             Throw New ApplicationException("图片必须是32位带Alhpa通道的图片。")
         End If
-        Dim hObject_ As IntPtr = IntPtr.Zero
+        Dim previousObject As IntPtr = IntPtr.Zero
         Dim dc As IntPtr = Win32.GetDC(IntPtr.Zero)
-        Dim wnd As IntPtr = IntPtr.Zero
+        Dim hBitmap As IntPtr = IntPtr.Zero
         Dim windowDC As IntPtr = Win32.CreateCompatibleDC(dc)
         Try
             Dim destination As New Win32.NativePoint(Me.Left, Me.Top)
             Dim size As New Win32.NativeSize(Me.Width, Me.Height)
             Dim pblend As New Win32.NativeBlendFunction
-            Dim poin As New Win32.NativePoint(0, 0)
+            Dim sourcePoint As New Win32.NativePoint(0, 0)
             ' GetHbitmap creates a GDI bitmap that must be freed with DeleteObject, which the
             ' Finally block does.
-            wnd = bitmap.GetHbitmap(Color.FromArgb(0))
+            hBitmap = bitmap.GetHbitmap(Color.FromArgb(0))
             ' The previous object is kept so it can be selected back before the bitmap is deleted.
-            hObject_ = Win32.SelectObject(windowDC, wnd)
+            previousObject = Win32.SelectObject(windowDC, hBitmap)
             ' Source-over with constant alpha 255 and AlphaFormat 1 (AC_SRC_ALPHA) lets each
             ' pixel's own alpha set the shadow's opacity. Flag 2 is ULW_ALPHA.
             pblend.BlendOp = 0
-            pblend.SourceConstantAlpha = Byte.Parse("255")
+            pblend.SourceConstantAlpha = 255
             pblend.AlphaFormat = 1
             pblend.BlendFlags = 0
             ' A layered window shows only what this call gives it; SetVisibleCore keeps the
             ' shadow hidden while it has nothing (the Windows-DLL stand-in answers 0).
-            Me.hasContent = Win32.UpdateLayeredWindow(Me.Handle, dc, destination, size, windowDC, poin, 0, pblend, 2)
+            Me.hasContent = Win32.UpdateLayeredWindow(Me.Handle, dc, destination, size, windowDC, sourcePoint, 0, pblend, 2)
         Finally
             ' Order matters here: deselect the bitmap before deleting it, then release the screen
             ' DC and delete the memory DC.
-            If wnd <> IntPtr.Zero Then
-                Win32.SelectObject(windowDC, hObject_)
-                Win32.DeleteObject(wnd)
+            If hBitmap <> IntPtr.Zero Then
+                Win32.SelectObject(windowDC, previousObject)
+                Win32.DeleteObject(hBitmap)
             End If
             Win32.ReleaseDC(IntPtr.Zero, dc)
             Win32.DeleteDC(windowDC)
-            m_g.Dispose()
+            canvas.Dispose()
             bitmap.Dispose()
         End Try
     End Sub
@@ -170,21 +170,19 @@ Class SkinForm
         MyBase.SetVisibleCore(value And Me.hasContent)
     End Sub
 
-    ' Fields
-    Private mainForm As Object
+    Private mainForm As Form
     Private hasContent As Boolean
 
 
     Friend Class WindowStyleHelper
 
-        ' Methods
         Public Sub New()
         End Sub
 
-        Public Shared Sub SetResizable(ByVal control_0 As Control)
-            Dim hWnd As New HandleRef(control_0, control_0.Handle)
+        Public Shared Sub SetResizable(ByVal control As Control)
+            Dim hWnd As New HandleRef(control, control.Handle)
             Dim windowLong As Integer = Win32.GetWindowLongA(hWnd.Handle, -16)
-            hWnd = New HandleRef(control_0, control_0.Handle)
+            hWnd = New HandleRef(control, control.Handle)
             ' -16 is GWL_STYLE. This adds WS_THICKFRAME and WS_MINIMIZEBOX and keeps the existing
             ' style bits.
             Win32.SetWindowLongA(hWnd.Handle, -16, windowLong Or &H40000 Or &H20000)

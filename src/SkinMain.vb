@@ -83,14 +83,13 @@ Class SkinMain
     End Sub
 
     Private Sub SetRoundRegion()
-        Dim graphicsPath_ As New GraphicsPath
-        Dim rect_0 As New Rectangle(Point.Empty, MyBase.Size)
+        Dim bounds As New Rectangle(Point.Empty, MyBase.Size)
         ' The path is widened and unioned back in so the outline's edge pixels stay inside the
         ' region.
-        graphicsPath_ = RoundedShapes.RoundedPathBuilder.CreateRoundedPath(rect_0, 6, 0, True)
-        Dim region As New Region(graphicsPath_)
-        graphicsPath_.Widen(Pens.White)
-        region.Union(graphicsPath_)
+        Dim path As GraphicsPath = RoundedShapes.RoundedPathBuilder.CreateRoundedPath(bounds, 6, 0, True)
+        Dim region As New Region(path)
+        path.Widen(Pens.White)
+        region.Union(path)
         MyBase.Region = region
     End Sub
 
@@ -114,14 +113,13 @@ Class SkinMain
 
     Protected Overrides ReadOnly Property CreateParams As CreateParams
         Get
-            Dim createParams_ As CreateParams = MyBase.CreateParams
+            Dim params As CreateParams = MyBase.CreateParams
             ' WS_MINIMIZEBOX lets the borderless form still be minimized from the taskbar.
-            createParams_.Style = (createParams_.Style Or &H20000)
-            Return createParams_
+            params.Style = (params.Style Or &H20000)
+            Return params
         End Get
     End Property
 
-    ' Fields
     Private skinForm As SkinForm
     Private canMove As Boolean
 End Class
