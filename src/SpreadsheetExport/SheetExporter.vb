@@ -9,27 +9,27 @@ Friend Class SheetExporter
     ''' <summary>
     ''' Graba un stream a archvio
     ''' </summary>
-    ''' <param name="ob1stream">Stream a grabar</param>
+    ''' <param name="stream">Stream a grabar</param>
     ''' <param name="s_file">Archivo donde escribir stream</param>
     ''' <returns>True/False</returns>
-    Public Shared Function WriteStreamToFile(ByVal ob1stream As Object, ByVal s_file As Object) As Boolean
+    Public Shared Function WriteStreamToFile(ByVal stream As Object, ByVal s_file As Object) As Boolean
         Dim fs As FileStream
         fs = New FileStream(CType(s_file, String), FileMode.Create, FileAccess.Write)
 
-        ' ob1stream must be a MemoryStream and s_file a String, or the casts throw.
-        Dim bytea() As Byte = CType(CType(ob1stream, MemoryStream).ToArray, Byte())
+        ' stream must be a MemoryStream and s_file a String, or the casts throw.
+        Dim bytes() As Byte = CType(stream, MemoryStream).ToArray
 
-        fs.Write(bytea, 0, bytea.Length)
+        fs.Write(bytes, 0, bytes.Length)
         fs.Flush()
         fs.Close()
         fs.Dispose()
 
-        bytea = Nothing
+        bytes = Nothing
         ' Write errors surface as exceptions, because every path that finishes returns True.
         Return True
     End Function
 
-    Public Shared Function ReadExcelToTable(ByVal IDEXPORT As Object, ByRef p_result As Boolean) As DataTable
+    Public Shared Function ReadExcelToTable(ByVal filePath As Object, ByRef p_result As Boolean) As DataTable
 
         Dim s_Ext As String
         Dim s_archivo As String
@@ -38,12 +38,11 @@ Friend Class SheetExporter
         ' the function returns Nothing.
         p_result = False
 
-        s_archivo = CType(IDEXPORT, String)
-        s_Ext = Path.GetExtension(CType(IDEXPORT, String))
+        s_archivo = CType(filePath, String)
+        s_Ext = Path.GetExtension(CType(filePath, String))
 
         Try
-            Dim tempDomain As String = Guid.NewGuid.ToString
-            s_archivo = CType(IDEXPORT, String)
+            s_archivo = CType(filePath, String)
 
             ' The comparison is exact and case-sensitive against the extension with its leading
             ' dot. Any other extension falls through to the error message.
@@ -172,47 +171,47 @@ Friend Class SheetExporter
     ''' </summary>
     Public Shared Function ExportWorkbookWithDialog(ByVal p_DataTables As Object, ByVal p_Path As Object, ByRef p_Estado As ToolStripStatusLabel) As Boolean
         Dim sfdArchivo As SaveFileDialog
-        Dim hs As HSSFWorkbook
+        Dim workbook As HSSFWorkbook
         Dim hssfsheetSheet As HSSFSheet
         Dim hssf_headerrowSheet As HSSFRow
         Dim hssf_rowSheet As HSSFRow
         Dim l_ms As MemoryStream
 
-        Dim iDef As Long = 0
+        Dim lastTable As Long = 0
         Dim row_cpt As Long = 0
-        Dim iDef4 As Long
-        Dim iDef5 As Integer
-        Dim iDef2 As Integer
-        Dim iDef6 As Integer
+        Dim tableIndex As Long
+        Dim headerColumn As Integer
+        Dim rowIndex As Integer
+        Dim column As Integer
 
-        ' UBound gives the last index, so with three tables iDef is 2 and the loop runs 0 to 2.
-        iDef = UBound(CType(p_DataTables, Array), 1)
+        ' UBound gives the last index, so with three tables lastTable is 2 and the loop runs 0 to 2.
+        lastTable = UBound(CType(p_DataTables, Array), 1)
 
         '-------------------------------------------------------
         '   Generando el libro según el documento seleccionado
         '-------------------------------------------------------
 
-        hs = New HSSFWorkbook
-        hssfsheetSheet = CType(hs.CreateSheet(ResourceStore.StringResources.eeh(1634)), HSSFSheet)
+        workbook = New HSSFWorkbook
+        hssfsheetSheet = CType(workbook.CreateSheet(ResourceStore.StringResources.eeh(1634)), HSSFSheet)
         hssf_headerrowSheet = CType(hssfsheetSheet.CreateRow(0), HSSFRow)
 
-        For iDef4 = 0 To iDef
+        For tableIndex = 0 To lastTable
 
             ' The status shows the total table count and then the current table's 1-based
             ' position.
-            p_Estado.Text = ResourceStore.StringResources.eeh(1650) & CStr(iDef + 1) & _
-                ResourceStore.StringResources.eeh(1728) & CStr(iDef4 + 1)
+            p_Estado.Text = ResourceStore.StringResources.eeh(1650) & CStr(lastTable + 1) & _
+                ResourceStore.StringResources.eeh(1728) & CStr(tableIndex + 1)
 
             ' Only the first table's column names become the header. Every table is stacked in one
             ' sheet, continuing row_cpt, and later tables' cells sit under those headers by
             ' position.
-            If iDef4 = 0 Then
-                For iDef5 = 0 To CType(CType(p_DataTables, Object())(CInt(iDef4)), DataTable).Columns.Count - 1
-                    hssf_headerrowSheet.CreateCell(iDef5).SetCellValue(CType(CType(p_DataTables, Object())(CInt(iDef4)), DataTable).Columns(iDef5).ColumnName)
+            If tableIndex = 0 Then
+                For headerColumn = 0 To CType(CType(p_DataTables, Object())(CInt(tableIndex)), DataTable).Columns.Count - 1
+                    hssf_headerrowSheet.CreateCell(headerColumn).SetCellValue(CType(CType(p_DataTables, Object())(CInt(tableIndex)), DataTable).Columns(headerColumn).ColumnName)
                 Next
             End If
 
-            For iDef2 = 0 To CType(CType(p_DataTables, Object())(CInt(iDef4)), DataTable).Rows.Count - 1
+            For rowIndex = 0 To CType(CType(p_DataTables, Object())(CInt(tableIndex)), DataTable).Rows.Count - 1
 
                 row_cpt += 1
 
@@ -227,8 +226,8 @@ Friend Class SheetExporter
 
                 hssf_rowSheet = CType(hssfsheetSheet.CreateRow(CInt(row_cpt)), HSSFRow)
 
-                For iDef6 = 0 To CType(CType(p_DataTables, Object())(CInt(iDef4)), DataTable).Columns.Count - 1
-                    hssf_rowSheet.CreateCell(iDef6).SetCellValue(CType(CType(p_DataTables, Object())(CInt(iDef4)), DataTable).Rows(iDef2)(iDef6).ToString)
+                For column = 0 To CType(CType(p_DataTables, Object())(CInt(tableIndex)), DataTable).Columns.Count - 1
+                    hssf_rowSheet.CreateCell(column).SetCellValue(CType(CType(p_DataTables, Object())(CInt(tableIndex)), DataTable).Rows(rowIndex)(column).ToString)
                 Next
             Next
         Next
@@ -249,15 +248,15 @@ Friend Class SheetExporter
             l_ms = New MemoryStream()
             ' The whole workbook is serialized to memory first and then written to the file in one
             ' piece.
-            hs.Write(l_ms)
+            workbook.Write(l_ms)
             WriteStreamToFile(l_ms, sfdArchivo.FileName)
-            hs = Nothing
+            workbook = Nothing
             l_ms.Close()
             l_ms.Dispose()
 
             ExportWorkbookWithDialog = True
         Else
-            hs = Nothing
+            workbook = Nothing
             p_Estado.Text = ResourceStore.StringResources.eeh(1898)
             ExportWorkbookWithDialog = False
         End If

@@ -38,7 +38,7 @@ Namespace Widgets
                 End If
                 ' A weak reference does not keep the panel alive, so disposed panels can be
                 ' collected and later compacted away.
-                references.Add(New WeakReference(ToObjectValue(e)))
+                references.Add(New WeakReference(e))
             End SyncLock
         End Sub
 
@@ -56,14 +56,6 @@ Namespace Widgets
         Friend Shared Sub EnsureInitialized()
             Bootstrap.Bootstrapper.egq()
         End Sub
-
-        Friend Shared Function AlwaysTrue() As Boolean
-            Return True
-        End Function
-
-        Friend Shared Function AlwaysFalse() As Boolean
-            Return False
-        End Function
 
         Friend Shared Function CountOf(e As Object) As Integer
             Return CType(e, List(Of WeakReference)).Count
@@ -83,14 +75,6 @@ Namespace Widgets
 
         Friend Shared Sub SetCapacity(e As Object, capacity As Integer)
             CType(e, List(Of WeakReference)).Capacity = capacity
-        End Sub
-
-        Friend Shared Function ToObjectValue(e As Object) As Object
-            Return e
-        End Function
-
-        Friend Shared Sub ReleaseLock(e As Object)
-            System.Threading.Monitor.Exit(e)
         End Sub
 
         Friend Shared Sub RegisterReference(e As Object)
