@@ -29,12 +29,12 @@ Partial Class Form1
         SendMessage(Me.Handle, &HA1, 2, 0)
     End Sub
     Public mergeByRow As Merge_by_row
-    Public c1 As Control1
-    Public openFirst As Boolean
+    Public rowPage As TabItem
+    Public rowTabAdded As Boolean
 
     Public mergeByColumn As Merge_by_column
-    Public c2 As Control1
-    Public openFirst2 As Boolean '仅初始加载
+    Public columnPage As TabItem
+    Public columnTabAdded As Boolean '仅初始加载
     Private num As String = ""
     Private mob As String = ""
     Private mob2 As String = ""
@@ -43,15 +43,15 @@ Partial Class Form1
         FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
         ' These flags keep a second Load from adding the tabs again. The column tab is added
         ' before the row tab.
-        If openFirst2 = False Then
+        If columnTabAdded = False Then
             mergeByColumn = New Merge_by_column
-            c2 = TabControl1.TabItems.Add(mergeByColumn)
-            openFirst2 = True
+            columnPage = TabControl1.TabItems.Add(mergeByColumn)
+            columnTabAdded = True
         End If
-        If openFirst = False Then
+        If rowTabAdded = False Then
             mergeByRow = New Merge_by_row
-            c1 = TabControl1.TabItems.Add(mergeByRow)
-            openFirst = True
+            rowPage = TabControl1.TabItems.Add(mergeByRow)
+            rowTabAdded = True
         End If
         BackgroundWorker1.WorkerReportsProgress = True '容许一边执行计算线程一边更新状态
         BackgroundWorker1.WorkerSupportsCancellation = True '容许退出计算线程

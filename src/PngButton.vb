@@ -91,15 +91,15 @@ Class PngButton
     ''' If the cursor is outside on release, the press image stays.
     ''' </summary>
     Private Sub PngButton_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
-        'Detection of curosr on button.
-        If CeckPosCurosr() = True Then BackgroundImage = ImageHover
+        'Detection of cursor on button.
+        If IsCursorOverControl() = True Then BackgroundImage = ImageHover
     End Sub
 
     ''' <summary>
     ''' Compares the cursor's screen position with the corner saved at press, so it assumes the
     ''' control has not moved since then.
     ''' </summary>
-    Private Function CeckPosCurosr() As Boolean
+    Private Function IsCursorOverControl() As Boolean
         Dim pos As Point = Windows.Forms.Cursor.Position
         If (pos.X - png_pos.X >= 0 And pos.X - png_pos.X < Width) Then
             If (pos.Y - png_pos.Y >= 0 And pos.Y - png_pos.Y < Height) Then Return True

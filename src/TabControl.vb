@@ -14,7 +14,7 @@ Class TabControl
 
     Public Event SelectedItemChanged As EventHandler
 
-    Private ReadOnly pages As New List(Of Control1)
+    Private ReadOnly pages As New List(Of TabItem)
     Private selected As Integer = -1
 
     Public Sub New()
@@ -53,7 +53,7 @@ Class TabControl
     ''' <summary>
     ''' The page shown, or Nothing before the first page is added.
     ''' </summary>
-    Public ReadOnly Property SelectedItem As Control1
+    Public ReadOnly Property SelectedItem As TabItem
         Get
             Return If(selected < 0, Nothing, pages(selected))
         End Get
@@ -81,8 +81,8 @@ Class TabControl
         Return New Rectangle(index * (TabItemWidth + TabSpacing), 0, TabItemWidth, TabItemHeight)
     End Function
 
-    Private Function AddPage(ByVal form As Form) As Control1
-        Dim page As New Control1(form)
+    Private Function AddPage(ByVal form As Form) As TabItem
+        Dim page As New TabItem(form)
         page.SetBounds(0, TabItemHeight, Width, Math.Max(0, Height - TabItemHeight))
         page.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
         page.Visible = False
@@ -120,7 +120,7 @@ Class TabControl
             Me.owner = owner
         End Sub
 
-        Public Function Add(ByVal form As Form) As Control1
+        Public Function Add(ByVal form As Form) As TabItem
             Return owner.AddPage(form)
         End Function
     End Class
@@ -129,7 +129,7 @@ End Class
 ''' <summary>
 ''' A TabControl page: the form it hosts, no longer top-level, borderless and filling the page.
 ''' </summary>
-Class Control1
+Class TabItem
     Inherits Panel
 
     Public ReadOnly Property Form As Form

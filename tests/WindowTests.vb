@@ -53,16 +53,16 @@ Public Class WindowTests
     <Test>
     Public Sub Job3_ColumnTabFirstAndAClickShowsTheRowTab()
         Dim tabs As TabControl = form.TabControl1
-        Assert.That(form.c2.Form, [Is].SameAs(form.mergeByColumn))
-        Assert.That(form.c1.Form, [Is].SameAs(form.mergeByRow))
-        Assert.That(tabs.Controls, [Is].EqualTo({form.c2, form.c1}))
-        Assert.That(form.c1.Visible, [Is].False)
+        Assert.That(form.columnPage.Form, [Is].SameAs(form.mergeByColumn))
+        Assert.That(form.rowPage.Form, [Is].SameAs(form.mergeByRow))
+        Assert.That(tabs.Controls, [Is].EqualTo({form.columnPage, form.rowPage}))
+        Assert.That(form.rowPage.Visible, [Is].False)
         Dim changes As Integer = 0
         AddHandler tabs.SelectedItemChanged, Sub() changes += 1
         Dim second As Rectangle = tabs.GetTabBounds(1)
         Raise(tabs, "OnMouseClick", LeftClickAt(second.X + 5, second.Y + 5))
-        Assert.That(tabs.SelectedItem, [Is].SameAs(form.c1))
-        Assert.That(form.c1.Visible And Not form.c2.Visible, [Is].True)
+        Assert.That(tabs.SelectedItem, [Is].SameAs(form.rowPage))
+        Assert.That(form.rowPage.Visible And Not form.columnPage.Visible, [Is].True)
         Assert.That(changes, [Is].EqualTo(1))
         Assert.That(form.mergeByRow.ContainsFocus, [Is].True, "Form1's handler focuses the page's form")
         Raise(tabs, "OnMouseClick", LeftClickAt(second.X + 5, second.Y + 5))
