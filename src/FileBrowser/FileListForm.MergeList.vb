@@ -160,13 +160,13 @@ Namespace FileBrowser
             ' exporter. Both exporters are created either way.
             If CheckBox1.Checked Then
                 If CheckBox3.Checked Then
-                    If alternateExporter.ExportListViewAlternate(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
+                    If alternateExporter.CopyAllSheetsAsNewSheets(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
                         Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
                     End If
                 Else
-                    If exporter.ExportListViewWithPrompt(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
+                    If exporter.StackAllSheetsOnFirstSheet(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
                         Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
@@ -174,13 +174,13 @@ Namespace FileBrowser
                 End If
             Else
                 If CheckBox3.Checked Then
-                    If alternateExporter.ExportListView(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
+                    If alternateExporter.CopySheetsAsNewSheets(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
                         Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()
                     End If
                 Else
-                    If exporter.ExportListViewToFile(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
+                    If exporter.StackRowsSheetBySheet(ListView2, _selectedFolder, ToolStripStatusLabel2, 1) Then
                         Me.Focus()
                         Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()

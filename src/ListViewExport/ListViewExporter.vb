@@ -5,7 +5,7 @@ Namespace ListViewExport
         ''' Column 4 of each item holds the file path and column 2 the name shown. Returns True only
         ''' when the user saves the result.
         ''' </summary>
-        Public Function ExportListView(ByRef list As ListView, folder As String, ByRef status As ToolStripStatusLabel, Optional maxSheets As Byte = 1) As Boolean
+        Public Function CopySheetsAsNewSheets(ByRef list As ListView, folder As String, ByRef status As ToolStripStatusLabel, Optional maxSheets As Byte = 1) As Boolean
             Dim startFolder As String = folder
             Dim sheetIndex As Integer = 0
             Dim i As Long
@@ -134,10 +134,10 @@ Namespace ListViewExport
         End Function
 
         ''' <summary>
-        ''' Like ExportListView, but copies all sheets of each file. maxSheets only sets how many
+        ''' Like CopySheetsAsNewSheets, but copies all sheets of each file. maxSheets only sets how many
         ''' sheets the new workbook starts with.
         ''' </summary>
-        Public Function ExportListViewAlternate(ByRef list As ListView, folder As String, ByRef status As ToolStripStatusLabel, Optional maxSheets As Byte = 1) As Boolean
+        Public Function CopyAllSheetsAsNewSheets(ByRef list As ListView, folder As String, ByRef status As ToolStripStatusLabel, Optional maxSheets As Byte = 1) As Boolean
             Dim startFolder As String = folder
             Dim sheetIndex As Integer = 0
             Dim i As Long
@@ -253,7 +253,7 @@ Namespace ListViewExport
         ''' Pastes sheet i of every file into sheet i of the result, side by side, instead of adding
         ''' new sheets. Returns True only when the user saves the result.
         ''' </summary>
-        Public Function ExportListViewFallback(ByRef list As ListView, folder As String, ByRef status As ToolStripStatusLabel, Optional maxSheets As Byte = 1) As Boolean
+        Public Function PlaceSheetsSideBySide(ByRef list As ListView, folder As String, ByRef status As ToolStripStatusLabel, Optional maxSheets As Byte = 1) As Boolean
             Dim startFolder As String = folder
             Dim i As Long
             Dim index As Integer

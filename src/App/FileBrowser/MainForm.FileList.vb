@@ -191,7 +191,7 @@ Partial Class MainForm
                 Next
                 If ModeRadioButton1.Checked Then
                     Dim exporter As New App.ListViewExport.ListViewExporter
-                    If exporter.ExportListViewSilently(GetResultListView(Me), _selectedFolder, StatusLabel2, 1) Then
+                    If exporter.PlaceColumnsSideBySide(GetResultListView(Me), _selectedFolder, StatusLabel2, 1) Then
                         Me.Focus()
                         Dim doneMessage As New MyBox("", "")
                         doneMessage.ShowDialog()

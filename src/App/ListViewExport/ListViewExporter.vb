@@ -6,9 +6,8 @@ Namespace App.ListViewExport
         ''' the rows already on target sheet N, for at most sheetCount sheets. Returns True only
         ''' when the user confirms the save dialog.
         ''' </summary>
-        Public Function ExportListViewToFile(ByRef listView As ListView, folderPath As String, ByRef statusLabel As ToolStripStatusLabel, Optional ByVal sheetCount As Byte = 1) As Boolean
+        Public Function StackRowsSheetBySheet(ByRef listView As ListView, folderPath As String, ByRef statusLabel As ToolStripStatusLabel, Optional ByVal sheetCount As Byte = 1) As Boolean
 
-            Dim do1 As String = folderPath
             Dim [in] As Boolean
             Dim doluSayilari() As Integer
             Dim exceluygulama, hedefKitap, kaynakKitap, kaynakSayfa, kopyaAlani As Object
@@ -106,7 +105,7 @@ Namespace App.ListViewExport
                 dia.FileName = ""
                 dia.Filter = ""
                 ' Uses the folder as passed, before the backslash was added.
-                dia.InitialDirectory = do1
+                dia.InitialDirectory = folderPath
                 dia.RestoreDirectory = True
 
                 If dia.ShowDialog() = DialogResult.OK Then
@@ -163,9 +162,8 @@ Namespace App.ListViewExport
         ''' many sheets the new workbook gets. Example: files with 3 and 2 sheets give five blocks
         ''' on sheet 1.
         ''' </summary>
-        Public Function ExportListViewWithPrompt(ByRef listView As ListView, folderPath As String, ByRef statusLabel As ToolStripStatusLabel, Optional ByVal sheetCount As Byte = 1) As Boolean
+        Public Function StackAllSheetsOnFirstSheet(ByRef listView As ListView, folderPath As String, ByRef statusLabel As ToolStripStatusLabel, Optional ByVal sheetCount As Byte = 1) As Boolean
 
-            Dim do1 As String = folderPath
             Dim [in] As Boolean
             Dim doluSayilari() As Integer
             Dim exceluygulama, hedefKitap, kaynakKitap, kaynakSayfa, kopyaAlani As Object
@@ -242,7 +240,7 @@ Namespace App.ListViewExport
                 dia.Title = "Tablo kaydetme yeri"
                 dia.FileName = ""
                 dia.Filter = ""
-                dia.InitialDirectory = do1
+                dia.InitialDirectory = folderPath
                 dia.RestoreDirectory = True
 
                 If dia.ShowDialog() = DialogResult.OK Then
@@ -294,9 +292,8 @@ Namespace App.ListViewExport
         ''' Places each file's data to the right of the previous file's. Source sheet N goes next to
         ''' the columns already on target sheet N, for at most sheetCount sheets.
         ''' </summary>
-        Public Function ExportListViewSilently(ByRef listView As ListView, folderPath As String, ByRef statusLabel As ToolStripStatusLabel, Optional ByVal sheetCount As Byte = 1) As Boolean
+        Public Function PlaceColumnsSideBySide(ByRef listView As ListView, folderPath As String, ByRef statusLabel As ToolStripStatusLabel, Optional ByVal sheetCount As Byte = 1) As Boolean
 
-            Dim do1 As String = folderPath
             Dim [in] As Boolean
             Dim doluSayilari() As Integer
             Dim exceluygulama, hedefKitap, kaynakKitap, kaynakSayfa, kopyaAlani As Object
@@ -369,7 +366,7 @@ Namespace App.ListViewExport
                 dia.Title = "Tablo kaydetme yeri"
                 dia.FileName = ""
                 dia.Filter = ""
-                dia.InitialDirectory = do1
+                dia.InitialDirectory = folderPath
                 dia.RestoreDirectory = True
 
                 If dia.ShowDialog() = DialogResult.OK Then

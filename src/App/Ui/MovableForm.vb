@@ -82,15 +82,14 @@ Namespace App.Ui
         End Sub
 
         Private Sub UpdateRegion()
-            Dim p As New GraphicsPath()
-            Dim r As New Rectangle(Point.Empty, Me.Size)
-            p = RoundedPathBuilder.CreateRoundedPath(r, 6, 0, True)
-            Dim rgn As System.Drawing.Region = New System.Drawing.Region(p)
+            Dim bounds As New Rectangle(Point.Empty, Me.Size)
+            Dim path As GraphicsPath = RoundedPathBuilder.CreateRoundedPath(bounds, 6, 0, True)
+            Dim region As New System.Drawing.Region(path)
             ' Widening by the 1-pixel pen and adding that to the region keeps the outline stroke
             ' on the edge from being clipped.
-            p.Widen(Pens.White)
-            rgn.Union(p)
-            Me.Region = rgn
+            path.Widen(Pens.White)
+            region.Union(path)
+            Me.Region = region
         End Sub
 
         Protected Overrides Sub OnSizeChanged(ByVal e As EventArgs)
